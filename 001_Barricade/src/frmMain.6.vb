@@ -434,11 +434,11 @@ Partial Public Class frmMain
                 tmrBaloon.Enabled = True
                 tmrBaloon.Start()
                 ' The balloon asks for a 15000 ms (15 s) display time.
-                mainIcon.ShowBalloon(Peltalia.Windows.Forms.NewNotifyIcon.EBalloonIcon.Error, GetChangesString(), objLocal.strWarning, 15000)
+                mainIcon.ShowBalloon(Barricade.Maniaque.Windows.Forms.NewNotifyIcon.EBalloonIcon.Error, GetChangesString(), objLocal.strWarning, 15000)
             Else
                 tmrBaloon.Enabled = False
                 tmrBaloon.Stop()
-                mainIcon.ShowBalloon(Peltalia.Windows.Forms.NewNotifyIcon.EBalloonIcon.Info, objLocal.strNoChangesFound, objLocal.strWarning, 15000)
+                mainIcon.ShowBalloon(Barricade.Maniaque.Windows.Forms.NewNotifyIcon.EBalloonIcon.Info, objLocal.strNoChangesFound, objLocal.strWarning, 15000)
             End If
         End If
     End Sub

@@ -83,6 +83,35 @@ Partial Public Class frmMain
         Next
     End Sub
 
+    ''' <summary>
+    ''' Puts the item under its category root unless an equal node is already there. The watcher
+    ''' threads call this too, so the add itself runs on the tree's own thread.
+    ''' </summary>
+    Public Sub AddToTv(ByVal objTv As TreeView, ByVal objItem As Object)
+        Dim lngIndex As Integer
+        If TypeOf (objItem) Is BarricadeItemFile Then
+            lngIndex = 0
+        ElseIf TypeOf (objItem) Is BarricadeItemFolder Then
+            lngIndex = 1
+        ElseIf TypeOf (objItem) Is BarricadeItemRegValue Then
+            lngIndex = 2
+        ElseIf TypeOf (objItem) Is BarricadeItemRegKey Then
+            lngIndex = 3
+        End If
+
+        Dim objNode As TreeNode
+        For Each objNode In objTv.Nodes(lngIndex).Nodes
+            If ItemsEq(objNode.Tag, objItem) Then Exit Sub
+        Next
+
+        objNode = New TreeNode(objItem.Name)
+        objNode.ImageIndex = lngIndex
+        objNode.SelectedImageIndex = lngIndex
+        objNode.Tag = objItem
+
+        objTv.Invoke(New NodesAddDelegate(AddressOf objTv.Nodes(lngIndex).Nodes.Add), New Object() {objNode})
+    End Sub
+
 #Region "Handlers"
     Private Sub tvObj_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles tvObj.Click, tvChanges.Click
@@ -321,7 +350,7 @@ Partial Public Class frmMain
         ' The balloon is shown again on every tick for as long as changes remain, with a timeout
         ' of 15000 ms.
         If HaveChanges() Then
-            mainIcon.ShowBalloon(Peltalia.Windows.Forms.NewNotifyIcon.EBalloonIcon.Error, GetChangesString, _
+            mainIcon.ShowBalloon(Barricade.Maniaque.Windows.Forms.NewNotifyIcon.EBalloonIcon.Error, GetChangesString, _
             objLocal.strWarning, 15000)
         End If
     End Sub

@@ -51,9 +51,9 @@ Partial Public Class frmMain
     Friend WithEvents panelConfig As System.Windows.Forms.Panel
     Friend WithEvents mnuTray As System.Windows.Forms.ContextMenu
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents mainIconIdle As Peltalia.Windows.Forms.NewNotifyIcon
-    Friend WithEvents mainIconAlarm As Peltalia.Windows.Forms.NewNotifyIcon
-    Friend WithEvents mainIcon As Peltalia.Windows.Forms.NewNotifyIcon
+    Friend WithEvents mainIconIdle As Barricade.Maniaque.Windows.Forms.NewNotifyIcon
+    Friend WithEvents mainIconAlarm As Barricade.Maniaque.Windows.Forms.NewNotifyIcon
+    Friend WithEvents mainIcon As Barricade.Maniaque.Windows.Forms.NewNotifyIcon
     Friend WithEvents line1 As System.Windows.Forms.Label
     Friend WithEvents mnuTrayLine1 As Global.Barricade.XPMenuItem
     Friend WithEvents mnuTrayExit As Global.Barricade.XPMenuItem
