@@ -18,6 +18,20 @@ Partial Public Class frmMain
         System.Windows.Forms.Application.Run(New frmMain)
     End Sub
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        Config = New clsCfg
+        objLocal = New BarricadeLocalize(Nothing)
+        CurrentProcess = Process.GetCurrentProcess
+        ' Just below the option buttons, with the same 8-pixel margins as the designer's panelAbout.
+        objPanelPosition = New Point(8, 80)
+        strConfigFile = Application.StartupPath & "\Barricade.cfg"
+    End Sub
+
     ''' <summary>
     ''' disposing is True only on an explicit Dispose call. Owned components are released only then,
     ''' because from a finalizer they may already have been finalized.

@@ -11,7 +11,7 @@ Partial Public Class frmMain
     ''' CurrentProcess must be set before this handler runs. Idle priority class makes the whole
     ''' process, including the watcher threads, yield to other programs.
     ''' </summary>
-    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CurrentProcess.PriorityClass = ProcessPriorityClass.Idle
         SetupRightToLeft()
         StartUp()
