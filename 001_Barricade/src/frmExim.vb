@@ -10,7 +10,7 @@ Public Class frmExim
 
     Private objPanelPosition As Point
 
-    Private objCfg As clsCfg
+    Private objCfg As New clsCfg
     Private objAction As enumAction
     Private blnChange As Boolean
 
