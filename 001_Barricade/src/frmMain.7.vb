@@ -84,8 +84,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Puts the item under its category root unless an equal node is already there. The watcher
-    ''' threads call this too, so the add itself runs on the tree's own thread.
+    ''' Puts the item under its category root unless an equal node is already there. The add is
+    ''' handed to the tree's own thread.
     ''' </summary>
     Public Sub AddToTv(ByVal objTv As TreeView, ByVal objItem As Object)
         Dim lngIndex As Integer
@@ -335,6 +335,12 @@ Partial Public Class frmMain
     End Function
 
     Private Sub ShowChanges(ByVal objObject As Object, ByVal blnChanged As Boolean)
+        ' The watcher threads call this, while the trees, the tray icon and the balloon timer
+        ' belong to the form's thread, so the work is handed to that thread.
+        If InvokeRequired Then
+            Invoke(New Action(Of Object, Boolean)(AddressOf ShowChanges), objObject, blnChanged)
+            Exit Sub
+        End If
         If blnChanged Then
             AddToTv(tvChanges, objObject)
         Else
