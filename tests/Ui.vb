@@ -1,0 +1,102 @@
+Imports System.Reflection
+
+''' <summary>
+''' Drives the forms as a user would: runs their queued work, answers the dialogs they open and
+''' reaches the private members that the form's own handlers use.
+''' </summary>
+Module Ui
+
+    ''' <summary>Runs the thread's window messages until the condition holds or the time is up.</summary>
+    Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim limit As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > limit Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Each step answers the next modal form that opens on this thread (a dialog or a message
+    ''' box), in order. Texts holds what every message box said.
+    ''' </summary>
+    Function Answer(ByVal ParamArray steps() As Action(Of Form)) As List(Of String)
+        Dim queue As New Queue(Of Action(Of Form))(steps)
+        Dim texts As New List(Of String)
+        Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim shown As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f))
+                                   If shown Is Nothing Then Exit Sub
+                                   handled.Add(shown)
+                                   If shown.GetType.Name = "MessageBoxForm" Then texts.Add(CStr(GetField(shown, "msgbox_text")))
+                                   If queue.Count > 0 Then queue.Dequeue()(shown)
+                                   If queue.Count = 0 Then timer.Stop()
+                               End Sub
+        timer.Start()
+        Return texts
+    End Function
+
+    ''' <summary>Clicks the button with this text on the form.</summary>
+    Function Click(ByVal text As String) As Action(Of Form)
+        Return Sub(f) FindButton(f, text).PerformClick()
+    End Function
+
+    Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text Then Return c
+            Dim inner As Button = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Function GetField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(target, value)
+    End Sub
+
+    Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
+    End Function
+
+    ''' <summary>A folder of its own for one test.</summary>
+    Function NewFolder() As String
+        Dim strPath As String = Path.Combine(Path.GetTempPath, "barricade-tests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(strPath)
+        Return strPath
+    End Function
+
+    ''' <summary>
+    ''' Starts the main window as Main does, on a settings file of the test's own that holds the
+    ''' given items and every scanning switch on.
+    ''' </summary>
+    Function StartMain(ByVal ParamArray items() As Object) As Barricade.frmMain
+        Dim objCfg As New Barricade.clsCfg
+        For Each objItem As Object In items
+            If TypeOf objItem Is Barricade.BarricadeItemFile Then objCfg.Files.Add(objItem)
+            If TypeOf objItem Is Barricade.BarricadeItemFolder Then objCfg.Folders.Add(objItem)
+            If TypeOf objItem Is Barricade.BarricadeItemRegValue Then objCfg.RegValues.Add(objItem)
+            If TypeOf objItem Is Barricade.BarricadeItemRegKey Then objCfg.RegKeys.Add(objItem)
+        Next
+        objCfg.System.FileScanning = True
+        objCfg.System.FolderScanning = True
+        objCfg.System.RegValueScanning = True
+        objCfg.System.RegKeyScanning = True
+        Dim strFile As String = Path.Combine(NewFolder, "Barricade.cfg")
+        objCfg.Save(strFile)
+        Return StartMainOn(strFile)
+    End Function
+
+    Function StartMainOn(ByVal strFile As String) As Barricade.frmMain
+        Dim objForm As New Barricade.frmMain
+        SetField(objForm, "strConfigFile", strFile)
+        objForm.Show()
+        Return objForm
+    End Function
+
+End Module
