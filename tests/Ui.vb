@@ -27,21 +27,46 @@ Module Ui
         Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
+                                   For Each objWaiting As KeyValuePair(Of Form, Action) In waiting.ToList
+                                       If Not objWaiting.Key.Visible Then
+                                           waiting.Remove(objWaiting)
+                                           runner.BeginInvoke(objWaiting.Value)
+                                       End If
+                                   Next
+                                   If queue.Count = 0 Then
+                                       If waiting.Count = 0 Then timer.Stop()
+                                       Exit Sub
+                                   End If
                                    Dim shown As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f))
                                    If shown Is Nothing Then Exit Sub
                                    handled.Add(shown)
                                    If shown.GetType.Name = "MessageBoxForm" Then texts.Add(CStr(GetField(shown, "msgbox_text")))
-                                   If queue.Count > 0 Then queue.Dequeue()(shown)
-                                   If queue.Count = 0 Then timer.Stop()
+                                   shown.BeginInvoke(queue.Dequeue(), shown)
                                End Sub
         timer.Start()
         Return texts
     End Function
 
-    ''' <summary>Clicks the button with this text on the form.</summary>
-    Function Click(ByVal text As String) As Action(Of Form)
-        Return Sub(f) FindButton(f, text).PerformClick()
+    ''' <summary>Clicks the button with this text on the form, then runs the next action.</summary>
+    Function Click(ByVal text As String, Optional ByVal thenDo As Action = Nothing) As Action(Of Form)
+        Return Sub(f)
+                   FindButton(f, text).PerformClick()
+                   AfterClose(f, thenDo)
+               End Sub
     End Function
+
+    Private waiting As New List(Of KeyValuePair(Of Form, Action))
+    Private runner As Control
+
+    ''' <summary>Runs the action once the dialog has closed.</summary>
+    Sub AfterClose(ByVal f As Form, ByVal thenDo As Action)
+        If thenDo Is Nothing Then Exit Sub
+        If runner Is Nothing Then
+            runner = New Control
+            runner.CreateControl()
+        End If
+        waiting.Add(New KeyValuePair(Of Form, Action)(f, thenDo))
+    End Sub
 
     Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button
         For Each c As Control In parent.Controls

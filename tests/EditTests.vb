@@ -1,0 +1,145 @@
+Imports Barricade
+
+Public Class EditTests
+
+    <Fact>
+    Public Sub AddFileChecksTheNameAndDuplicatesThenStoresItsChecksum()
+        Dim strFolder As String = NewFolder()
+        Dim strFile As String = Path.Combine(strFolder, "a.txt")
+        File.WriteAllText(strFile, "one")
+        Dim objForm As frmMain = StartMain(New BarricadeItemFile("a", strFile))
+        Dim objEdit As frmEdit = Nothing
+
+        Dim texts As List(Of String) = Answer(
+            Sub(f)
+                objEdit = f
+                objEdit.txtFilePath.Text = strFile
+                objEdit.cmdOk.PerformClick()
+            End Sub,
+            Click("OK", Sub()
+                            objEdit.txtFileName.Text = "a"
+                            objEdit.cmdOk.PerformClick()
+                        End Sub),
+            Click("OK", Sub()
+                            objEdit.txtFileName.Text = "b"
+                            objEdit.cmdOk.PerformClick()
+                        End Sub))
+        objForm.mnuContextAddFile.PerformClick()
+
+        Assert.Equal({"Введите имя.", "Такой объект уже есть в списке."}, texts)
+        Assert.Equal("Добавить файл", objEdit.Text)
+        Assert.Equal(2, Config.Files.Count)
+        Assert.Equal(SHACheckSumFile(strFile), Config.Files(1).Checksum)
+        Assert.Equal({"a", "b"}, objForm.tvObj.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Same(Config.Files(1), objForm.tvObj.Nodes(0).Nodes(1).Tag)
+    End Sub
+
+    <Fact>
+    Public Sub AddFolderAsksAboutAMissingFolder()
+        Dim strFolder As String = NewFolder()
+        Dim objForm As frmMain = StartMain()
+        Dim objEdit As frmEdit = Nothing
+
+        Dim texts As List(Of String) = Answer(
+            Sub(f)
+                objEdit = f
+                objEdit.txtFolderName.Text = "docs"
+                objEdit.txtFolderPath.Text = Path.Combine(strFolder, "missing")
+                objEdit.chkFolderRecursive.Checked = True
+                objEdit.cmdOk.PerformClick()
+            End Sub,
+            Click("No", Sub()
+                            objEdit.txtFolderPath.Text = strFolder
+                            objEdit.cmdOk.PerformClick()
+                        End Sub))
+        objForm.mnuContextAddFolder.PerformClick()
+
+        Assert.Equal({"Папка не найдена. Все равно добавить?"}, texts)
+        Dim objFolder As BarricadeItemFolder = Config.Folders(0)
+        Assert.Equal(strFolder, objFolder.Path)
+        Assert.True(objFolder.Recursive)
+        Assert.Equal(SHACheckSum(objFolder.Value), objFolder.Checksum)
+        Assert.Equal("docs", objForm.tvObj.Nodes(1).Nodes(0).Text)
+    End Sub
+
+    ''' <summary>Takes the current user's hive from the list that the "..." button beside the hive opens.</summary>
+    Private Function PickCurrentUser(ByVal thenDo As Action) As Action(Of Form)
+        Return Sub(f)
+                   Dim objSelect As frmSelect = f
+                   objSelect.lvMain.Items.Cast(Of ListViewItem).First(Function(i) i.Text = Registry.CurrentUser.Name).Selected = True
+                   objSelect.cmdOk.PerformClick()
+                   AfterClose(f, thenDo)
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub AddRegistryValueWithTheHiveFromTheList()
+        Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        Registry.CurrentUser.CreateSubKey(strKey).SetValue("Colour", "blue")
+        Dim objForm As frmMain = StartMain()
+        Dim objEdit As frmEdit = Nothing
+
+        Answer(Sub(f)
+                   objEdit = f
+                   objEdit.txtRegValueName.Text = "colour"
+                   objEdit.txtRegValuePath.Text = strKey
+                   objEdit.txtRegValueValueName.Text = "Colour"
+                   objEdit.cmdRegValueHiveBrowse.PerformClick()
+               End Sub,
+               PickCurrentUser(Sub() objEdit.cmdOk.PerformClick()))
+        objForm.mnuContextAddRegValue.PerformClick()
+
+        Dim objValue As BarricadeItemRegValue = Config.RegValues(0)
+        Assert.Equal(RegistryHive.CurrentUser, objValue.RegHive)
+        Assert.Equal("blue", objValue.Value)
+        Assert.Equal(SHACheckSum("blue"), objValue.Checksum)
+        Assert.Equal("colour", objForm.tvObj.Nodes(2).Nodes(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddRegistryKeyWithTheHiveFromTheList()
+        Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        Registry.CurrentUser.CreateSubKey(strKey & "\Sub")
+        Dim objForm As frmMain = StartMain()
+        Dim objEdit As frmEdit = Nothing
+
+        Answer(Sub(f)
+                   objEdit = f
+                   objEdit.txtRegKeyName.Text = "key"
+                   objEdit.txtRegKeyPath.Text = strKey
+                   objEdit.chkRegKeyRecursive.Checked = True
+                   objEdit.cmdRegKeyHiveBrowse.PerformClick()
+               End Sub,
+               PickCurrentUser(Sub() objEdit.cmdOk.PerformClick()))
+        objForm.mnuContextAddRegKey.PerformClick()
+
+        Dim objKey As BarricadeItemRegKey = Config.RegKeys(0)
+        Assert.Equal(RegistryHive.CurrentUser, objKey.RegHive)
+        Assert.True(objKey.Recursive)
+        Assert.Equal(SHACheckSum(objKey.Value), objKey.Checksum)
+        Assert.Contains("\sub", objKey.Value)
+        Assert.Equal("key", objForm.tvObj.Nodes(3).Nodes(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickEditsTheItemInPlace()
+        Dim strFile As String = Path.Combine(NewFolder, "a.txt")
+        Dim objForm As frmMain = StartMain(New BarricadeItemFile("a", strFile))
+        objForm.tvObj.SelectedNode = objForm.tvObj.Nodes(0).Nodes(0)
+        Dim strOldName As String = Nothing
+
+        Answer(Sub(f)
+                   Dim objEdit As frmEdit = f
+                   strOldName = objEdit.txtFileName.Text
+                   objEdit.txtFileName.Text = "renamed"
+                   objEdit.cmdOk.PerformClick()
+               End Sub, Click("Yes"))
+        CallPrivate(objForm, "tvObj_DoubleClick", objForm.tvObj, EventArgs.Empty)
+
+        Assert.Equal("a", strOldName)
+        Assert.Equal("renamed", Config.Files(0).Name)
+        Assert.Equal(1, Config.Files.Count)
+        Assert.Equal("renamed", objForm.tvObj.Nodes(0).Nodes(0).Text)
+    End Sub
+
+End Class
