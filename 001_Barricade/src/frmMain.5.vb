@@ -128,7 +128,7 @@ Partial Public Class frmMain
                 Select Case tvChanges.SelectedNode.Index
                     Case 0
                         Config.System.FileScanning = False
-                        For Each nodChange As TreeNode In tvChanges.SelectedNode.Nodes
+                        For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
                             ' A wildcard path is checked as one unit. Each matching file's
                             ' checksum is appended in the order GetFiles returns them, and that
                             ' joined string is hashed. If the matches come back in a different
@@ -150,7 +150,7 @@ Partial Public Class frmMain
                         Config.System.FileScanning = True
                     Case 1
                         Config.System.FolderScanning = False
-                        For Each nodChange As TreeNode In tvChanges.SelectedNode.Nodes
+                        For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
                             ' Folders and registry items are checksummed from their Value text
                             ' rather than read from disk here.
                             nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
@@ -159,14 +159,14 @@ Partial Public Class frmMain
                         Config.System.FolderScanning = True
                     Case 2
                         Config.System.RegValueScanning = False
-                        For Each nodChange As TreeNode In tvChanges.SelectedNode.Nodes
+                        For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
                             nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
                         Config.System.RegValueScanning = True
                     Case 3
                         Config.System.RegKeyScanning = False
-                        For Each nodChange As TreeNode In tvChanges.SelectedNode.Nodes
+                        For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
                             nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
