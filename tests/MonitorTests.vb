@@ -1,0 +1,108 @@
+Imports Barricade
+
+Public Class MonitorTests
+
+    Private Function Count(ByVal objForm As frmMain, ByVal intCategory As Integer) As Integer
+        Return objForm.tvChanges.Nodes(intCategory).Nodes.Count
+    End Function
+
+    ''' <summary>A file watched with its current checksum, as Add leaves it.</summary>
+    Private Function WatchedFile(ByVal strName As String, ByVal strPath As String) As BarricadeItemFile
+        Dim objFile As New BarricadeItemFile(strName, strPath)
+        objFile.Checksum = SHACheckSumFile(strPath)
+        Return objFile
+    End Function
+
+    <Fact>
+    Public Sub ChangesOfEveryKindShowOnceAndTurnTheIconToAlarm()
+        Dim strFolder As String = NewFolder()
+        Dim strFile As String = Path.Combine(strFolder, "a.txt")
+        File.WriteAllText(strFile, "one")
+        Dim strWatched As String = Directory.CreateDirectory(Path.Combine(strFolder, "watched")).FullName
+        Dim strLogs As String = Directory.CreateDirectory(Path.Combine(strFolder, "logs")).FullName
+        File.WriteAllText(Path.Combine(strLogs, "1.txt"), "1")
+        Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        Dim objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
+        objKey.SetValue("Colour", "blue")
+
+        ' A wildcard path needs a root without wildcards; under MONO_IOMAP "\.\" is the file system's root.
+        Dim strPattern As String = "\." & strLogs.Replace("/", "\") & "\*.txt"
+        Dim objPattern As New BarricadeItemFile("logs", strPattern)
+        objPattern.Checksum = SHACheckSum(String.Concat(GetFiles(strPattern).Cast(Of String).Select(Function(f) SHACheckSumFile(f))))
+        Dim objFolder As New BarricadeItemFolder("watched", strWatched)
+        objFolder.Checksum = SHACheckSum(objFolder.Value)
+        Dim objValue As New BarricadeItemRegValue("colour", strKey, RegistryHive.CurrentUser, "Colour")
+        objValue.Checksum = SHACheckSum(objValue.Value)
+        Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
+        objRegKey.Checksum = SHACheckSum(objRegKey.Value)
+
+        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objRegKey)
+        WaitFor(Function() False, 5)
+        Assert.Equal({0, 0, 0, 0}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+
+        File.AppendAllText(strFile, "two")
+        File.WriteAllText(Path.Combine(strLogs, "2.txt"), "2")
+        File.WriteAllText(Path.Combine(strWatched, "new.txt"), "")
+        objKey.SetValue("Colour", "red")
+        objKey.CreateSubKey("Sub")
+
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 1 AndAlso Count(objForm, 3) = 1))
+        WaitFor(Function() False, 5)
+        Assert.Equal({2, 1, 1, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+        Assert.Equal(objForm.mainIconAlarm.Text, objForm.mainIcon.Text)
+        Assert.Contains("Файл: logs", objForm.GetChangesString)
+    End Sub
+
+    <Fact>
+    Public Sub ChangesViewRefreshesOneAndDeletesACategory()
+        Dim strFolder As String = NewFolder()
+        Dim objFiles As New List(Of BarricadeItemFile)
+        For Each strName As String In {"a", "b", "c"}
+            File.WriteAllText(Path.Combine(strFolder, strName), strName)
+            objFiles.Add(WatchedFile(strName, Path.Combine(strFolder, strName)))
+        Next
+        Dim objForm As frmMain = StartMain(objFiles.ToArray)
+        For Each strName As String In {"a", "b", "c"}
+            File.AppendAllText(Path.Combine(strFolder, strName), "changed")
+        Next
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 3))
+
+        objForm.tvChanges.SelectedNode = objForm.tvChanges.Nodes(0).Nodes(0)
+        Answer(Click("Yes"))
+        objForm.mnuContextChangesRefresh.PerformClick()
+        Assert.Equal(SHACheckSumFile(Path.Combine(strFolder, "a")), Config.Files(0).Checksum)
+        Assert.Equal(2, Count(objForm, 0))
+
+        objForm.tvChanges.SelectedNode = objForm.tvChanges.Nodes(0)
+        Answer(Click("Yes"), Click("Yes"))
+        objForm.mnuContextChangesDel.PerformClick()
+        Assert.Equal(0, Count(objForm, 0))
+        Assert.Equal({"a"}, Config.Files.Cast(Of BarricadeItemFile).Select(Function(f) f.Name))
+        Assert.Equal({"a"}, objForm.tvObj.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Equal(objForm.mainIconIdle.Text, objForm.mainIcon.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ChangesViewRefreshesAWholeCategory()
+        Dim strFolder As String = NewFolder()
+        Dim objFiles As New List(Of BarricadeItemFile)
+        For Each strName As String In {"a", "b"}
+            File.WriteAllText(Path.Combine(strFolder, strName), strName)
+            objFiles.Add(WatchedFile(strName, Path.Combine(strFolder, strName)))
+        Next
+        Dim objForm As frmMain = StartMain(objFiles.ToArray)
+        File.AppendAllText(Path.Combine(strFolder, "a"), "changed")
+        File.AppendAllText(Path.Combine(strFolder, "b"), "changed")
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2))
+
+        objForm.tvChanges.SelectedNode = objForm.tvChanges.Nodes(0)
+        Answer(Click("Yes"), Click("Yes"))
+        objForm.mnuContextChangesRefresh.PerformClick()
+
+        Assert.Equal(0, Count(objForm, 0))
+        Assert.Equal(SHACheckSumFile(Path.Combine(strFolder, "b")), Config.Files(1).Checksum)
+        WaitFor(Function() False, 5)
+        Assert.False(objForm.HaveChanges)
+    End Sub
+
+End Class
