@@ -124,4 +124,32 @@ Module Ui
         Return objForm
     End Function
 
+    ''' <summary>A copy of the built programs in a folder of the test's own, to run as a user does.</summary>
+    Function CopyOfPrograms() As String
+        Dim strFolder As String = NewFolder()
+        Dim strFrom As String = Path.GetDirectoryName(GetType(Barricade.frmMain).Assembly.Location)
+        For Each strFile As String In Directory.GetFiles(strFrom, "*", SearchOption.AllDirectories)
+            Dim strTo As String = Path.Combine(strFolder, strFile.Substring(strFrom.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(strTo))
+            File.Copy(strFile, strTo)
+        Next
+        Return strFolder
+    End Function
+
+    Function StartProgram(ByVal strFolder As String, ByVal strExe As String, Optional ByVal strArgs As String = "") As Process
+        Dim objInfo As New ProcessStartInfo("mono", strExe & " " & strArgs)
+        objInfo.WorkingDirectory = strFolder
+        objInfo.UseShellExecute = False
+        objInfo.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim objProcess As Process = Process.Start(objInfo)
+        Threading.Thread.Sleep(6000)
+        Return objProcess
+    End Function
+
+    ''' <summary>Mouse and keys on the display, through xdotool.</summary>
+    Sub XDo(ByVal strArgs As String)
+        Process.Start("xdotool", strArgs).WaitForExit()
+        Threading.Thread.Sleep(800)
+    End Sub
+
 End Module
