@@ -204,7 +204,7 @@ Partial Public Class frmMain
             ' fills it.
             BaseNodes(objEximForm.tvMain)
             Dim objEximDialog As DialogResult
-            Dim objEximText As String
+            Dim objEximText As Boolean
             objEximDialog = objEximForm.ShowImport(objEximText, objCmd.ImportFile)
         End If
 
