@@ -1,8 +1,8 @@
 Imports Barricade
 
 ''' <summary>
-''' Exit ends the process, so these run the program itself and use its tray menu through a tray
-''' host at the top left of the display.
+''' Exit ends the process and the command line is the process's own, so these run the program
+''' itself, and use its tray menu through a tray host at the top left of the display.
 ''' </summary>
 Public Class ExitTests
 
@@ -37,6 +37,25 @@ Public Class ExitTests
             Assert.True(objSaved.System.FileScanning)
         Finally
             objTray.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ImportSwitchOpensTheImportDialogAtStart()
+        Dim strFolder As String = CopyOfPrograms()
+        Dim objCfg As New clsCfg
+        objCfg.Files.Add(New BarricadeItemFile("a", "/tmp/a"))
+        objCfg.Save(Path.Combine(strFolder, "in.cfg"))
+
+        Dim objProcess As Process = StartProgram(strFolder, "Barricade.exe", "*import:in.cfg")
+        Try
+            ' The import dialog's path box is a window named after the file it loaded.
+            Dim objSearch As New ProcessStartInfo("xdotool", "search --name ^in.cfg$")
+            objSearch.UseShellExecute = False
+            objSearch.RedirectStandardOutput = True
+            Assert.NotEmpty(Process.Start(objSearch).StandardOutput.ReadToEnd.Trim)
+        Finally
+            objProcess.Kill()
         End Try
     End Sub
 
