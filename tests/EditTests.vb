@@ -1,6 +1,7 @@
 Imports Barricade
 
 Public Class EditTests
+    Inherits WithTrayIcons
 
     <Fact>
     Public Sub AddFileChecksTheNameAndDuplicatesThenStoresItsChecksum()

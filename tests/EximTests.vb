@@ -1,6 +1,7 @@
 Imports Barricade
 
 Public Class EximTests
+    Inherits WithTrayIcons
 
     <Fact>
     Public Sub ExportSavesTheTickedItemsAsASettingsFile()

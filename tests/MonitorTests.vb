@@ -1,6 +1,7 @@
 Imports Barricade
 
 Public Class MonitorTests
+    Inherits WithTrayIcons
 
     Private Function Count(ByVal objForm As frmMain, ByVal intCategory As Integer) As Integer
         Return objForm.tvChanges.Nodes(intCategory).Nodes.Count

@@ -1,6 +1,7 @@
 Imports Barricade
 
 Public Class ObjectsTests
+    Inherits WithTrayIcons
 
     <Fact>
     Public Sub DeleteOneItemThenAWholeCategoryAfterTwoConfirmations()

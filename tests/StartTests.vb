@@ -1,6 +1,7 @@
 Imports Barricade
 
 Public Class StartTests
+    Inherits WithTrayIcons
 
     <Fact>
     Public Sub StartShowsTheSavedItemsUnderTheFourCategories()

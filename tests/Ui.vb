@@ -117,8 +117,11 @@ Module Ui
         Return StartMainOn(strFile)
     End Function
 
+    Friend started As New List(Of Barricade.frmMain)
+
     Function StartMainOn(ByVal strFile As String) As Barricade.frmMain
         Dim objForm As New Barricade.frmMain
+        started.Add(objForm)
         SetField(objForm, "strConfigFile", strFile)
         objForm.Show()
         Return objForm
@@ -153,3 +156,18 @@ Module Ui
     End Sub
 
 End Module
+
+''' <summary>
+''' Takes the tray icons of the started windows down while the display is still there; left up,
+''' they are removed by finalizers after it is gone, which ends the test run.
+''' </summary>
+Public MustInherit Class WithTrayIcons
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each objForm As Barricade.frmMain In started
+            objForm.mainIcon.Visible = False
+        Next
+    End Sub
+
+End Class
