@@ -47,6 +47,7 @@ Public Class LangTests
         Assert.True(objProcess.WaitForExit(10000))
         Assert.Equal(strRussian, File.ReadAllText(strConfig & ".bak"))
         Assert.Equal(File.ReadAllText(Path.Combine(strFolder, "lng", "English.config")), File.ReadAllText(strConfig))
+        Assert.Contains("<bindingRedirect oldVersion=""0.0.0.0-8.0.0.0"" newVersion=""8.0.0.0"" />", File.ReadAllText(strConfig))
     End Sub
 
 End Class
