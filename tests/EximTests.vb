@@ -25,16 +25,17 @@ Public Class EximTests
     End Sub
 
     <Fact>
-    Public Sub ImportLoadsAFileAsksAboutExistingItemsAndRefillsTheTree()
+    Public Sub ImportLoadsAFileReplacesOrSkipsExistingItemsAndRefillsTheTree()
         Dim strFolder As String = NewFolder()
         Dim strBad As String = Path.Combine(strFolder, "bad.cfg")
         File.WriteAllText(strBad, "not settings")
         Dim strIn As String = Path.Combine(strFolder, "in.cfg")
         Dim objIn As New clsCfg
-        objIn.Files.Add(New BarricadeItemFile("a", "/tmp/a"))
-        objIn.Files.Add(New BarricadeItemFile("b", "/tmp/b"))
+        For Each strName As String In {"a", "b", "c"}
+            objIn.Files.Add(New BarricadeItemFile(strName, "/tmp/" & strName) With {.Checksum = "imported"})
+        Next
         objIn.Save(strIn)
-        Dim objForm As frmMain = StartMain(New BarricadeItemFile("a", "/tmp/a"))
+        Dim objForm As frmMain = StartMain(New BarricadeItemFile("a", "/tmp/a"), New BarricadeItemFile("c", "/tmp/c"))
         Dim objExim As frmExim = Nothing
         Dim enter As New KeyPressEventArgs(ChrW(13))
 
@@ -50,14 +51,15 @@ Public Class EximTests
                             objExim.tvMain.Nodes(0).Checked = True
                             objExim.cmdOk.PerformClick()
                         End Sub),
-            Click("No"), Click("OK"))
+            Click("Yes"), Click("No"), Click("OK"))
         objForm.mnuContextImport.PerformClick()
 
         Assert.StartsWith("Не удалось загрузить файл конфигурации.", texts(0))
         Assert.Equal("Такой объект уже есть. Заменить его?", texts(1))
-        Assert.Equal("Настройки импортированы.", texts(2))
-        Assert.Equal({"a", "b"}, Config.Files.Cast(Of BarricadeItemFile).Select(Function(i) i.Name))
-        Assert.Equal({"a", "b"}, objForm.tvObj.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Equal("Настройки импортированы.", texts(3))
+        Assert.Equal({"c", "a", "b"}, Config.Files.Cast(Of BarricadeItemFile).Select(Function(i) i.Name))
+        Assert.Equal({Nothing, "imported", "imported"}, Config.Files.Cast(Of BarricadeItemFile).Select(Function(i) i.Checksum))
+        Assert.Equal({"c", "a", "b"}, objForm.tvObj.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
     End Sub
 
 End Class

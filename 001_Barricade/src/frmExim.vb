@@ -209,7 +209,7 @@ Public Class frmExim
 
                                 ' The existing entry is removed first so that the Add below
                                 ' replaces it instead of duplicating it.
-                                Config.Files.Remove(objItem.Tag)
+                                Config.Files.Remove(Config.Files.Cast(Of BarricadeItemFile).First(Function(i) i.Compare(objItem.Tag)))
 
                                 blnAddItem = True
                             End If
@@ -247,7 +247,7 @@ Public Class frmExim
                             ElseIf msgResult = MsgBoxResult.Yes Then
                                 blnChange = True
 
-                                Config.Folders.Remove(objItem.Tag)
+                                Config.Folders.Remove(Config.Folders.Cast(Of BarricadeItemFolder).First(Function(i) i.Compare(objItem.Tag)))
 
                                 blnAddItem = True
                             End If
@@ -285,7 +285,7 @@ Public Class frmExim
                             ElseIf msgResult = MsgBoxResult.Yes Then
                                 blnChange = True
 
-                                Config.RegValues.Remove(objItem.Tag)
+                                Config.RegValues.Remove(Config.RegValues.Cast(Of BarricadeItemRegValue).First(Function(i) i.Compare(objItem.Tag)))
 
                                 blnAddItem = True
                             End If
@@ -323,7 +323,7 @@ Public Class frmExim
                             ElseIf msgResult = MsgBoxResult.Yes Then
                                 blnChange = True
 
-                                Config.RegKeys.Remove(objItem.Tag)
+                                Config.RegKeys.Remove(Config.RegKeys.Cast(Of BarricadeItemRegKey).First(Function(i) i.Compare(objItem.Tag)))
 
                                 blnAddItem = True
                             End If
