@@ -63,18 +63,33 @@ Public Class EditTests
         Assert.Equal("docs", objForm.tvObj.Nodes(1).Nodes(0).Text)
     End Sub
 
-    ''' <summary>Takes the current user's hive from the list that the "..." button beside the hive opens.</summary>
-    Private Function PickCurrentUser(ByVal thenDo As Action) As Action(Of Form)
+    ''' <summary>Takes the item with this text from the list that a "..." button opens: a hive, a value name.</summary>
+    Private Function PickFromList(ByVal strText As String, ByVal thenDo As Action) As Action(Of Form)
         Return Sub(f)
                    Dim objSelect As frmSelect = f
-                   objSelect.lvMain.Items.Cast(Of ListViewItem).First(Function(i) i.Text = Registry.CurrentUser.Name).Selected = True
+                   objSelect.lvMain.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strText).Selected = True
+                   objSelect.cmdOk.PerformClick()
+                   AfterClose(f, thenDo)
+               End Sub
+    End Function
+
+    ''' <summary>Opens the key's path in the registry tree dialog, selects the key and presses OK.</summary>
+    Private Function PickKey(ByVal strKey As String, ByVal thenDo As Action) As Action(Of Form)
+        Return Sub(f)
+                   Dim objSelect As frmSelectReg = f
+                   Dim objNode As TreeNode = objSelect.tvMain.Nodes(0)
+                   For Each strName As String In Split(strKey, "\")
+                       objNode.Expand()
+                       objNode = objNode.Nodes.Cast(Of TreeNode).First(Function(n) String.Equals(n.Text, strName, StringComparison.OrdinalIgnoreCase))
+                   Next
+                   objSelect.tvMain.SelectedNode = objNode
                    objSelect.cmdOk.PerformClick()
                    AfterClose(f, thenDo)
                End Sub
     End Function
 
     <Fact>
-    Public Sub AddRegistryValueWithTheHiveFromTheList()
+    Public Sub AddRegistryValueThroughTheHiveListTheKeyTreeAndTheValueList()
         Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
         Registry.CurrentUser.CreateSubKey(strKey).SetValue("Colour", "blue")
         Dim objForm As frmMain = StartMain()
@@ -82,44 +97,52 @@ Public Class EditTests
 
         Answer(Sub(f)
                    objEdit = f
-                   objEdit.txtRegValueName.Text = "colour"
-                   objEdit.txtRegValuePath.Text = strKey
-                   objEdit.txtRegValueValueName.Text = "Colour"
                    objEdit.cmdRegValueHiveBrowse.PerformClick()
                End Sub,
-               PickCurrentUser(Sub() objEdit.cmdOk.PerformClick()))
+               PickFromList(Registry.CurrentUser.Name, Sub() objEdit.cmdRegValuePathBrowse.PerformClick()),
+               PickKey(strKey, Sub() objEdit.cmdRegValueValueNameBrowse.PerformClick()),
+               PickFromList("Colour", Sub() objEdit.cmdOk.PerformClick()))
         objForm.mnuContextAddRegValue.PerformClick()
 
         Dim objValue As BarricadeItemRegValue = Config.RegValues(0)
         Assert.Equal(RegistryHive.CurrentUser, objValue.RegHive)
+        Assert.Equal(strKey.ToLower, objValue.Path.ToLower)
         Assert.Equal("blue", objValue.Value)
         Assert.Equal(SHACheckSum("blue"), objValue.Checksum)
-        Assert.Equal("colour", objForm.tvObj.Nodes(2).Nodes(0).Text)
+        Assert.Equal("Colour", objForm.tvObj.Nodes(2).Nodes(0).Text)
     End Sub
 
     <Fact>
-    Public Sub AddRegistryKeyWithTheHiveFromTheList()
+    Public Sub AddRegistryKeyThroughTheTreeAfterAWildcardDuplicate()
         Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
-        Registry.CurrentUser.CreateSubKey(strKey & "\Sub")
-        Dim objForm As frmMain = StartMain()
+        Registry.CurrentUser.CreateSubKey(strKey & "\Sub").Close()
+        Dim objForm As frmMain = StartMain(New BarricadeItemRegKey("tests", "Software\BarricadeT*", RegistryHive.CurrentUser))
         Dim objEdit As frmEdit = Nothing
 
-        Answer(Sub(f)
-                   objEdit = f
-                   objEdit.txtRegKeyName.Text = "key"
-                   objEdit.txtRegKeyPath.Text = strKey
-                   objEdit.chkRegKeyRecursive.Checked = True
-                   objEdit.cmdRegKeyHiveBrowse.PerformClick()
-               End Sub,
-               PickCurrentUser(Sub() objEdit.cmdOk.PerformClick()))
+        Dim texts As List(Of String) = Answer(
+            Sub(f)
+                objEdit = f
+                objEdit.txtRegKeyName.Text = "tests"
+                objEdit.txtRegKeyPath.Text = "Software\BarricadeT*"
+                objEdit.chkRegKeyRecursive.Checked = True
+                objEdit.cmdRegKeyHiveBrowse.PerformClick()
+            End Sub,
+            PickFromList(Registry.CurrentUser.Name, Sub() objEdit.cmdOk.PerformClick()),
+            Click("OK", Sub()
+                            objEdit.txtRegKeyName.Text = "picked"
+                            objEdit.cmdRegKeyBrowse.PerformClick()
+                        End Sub),
+            PickKey(strKey, Sub() objEdit.cmdOk.PerformClick()))
         objForm.mnuContextAddRegKey.PerformClick()
 
-        Dim objKey As BarricadeItemRegKey = Config.RegKeys(0)
+        Assert.Equal({"Такой объект уже есть в списке."}, texts)
+        Dim objKey As BarricadeItemRegKey = Config.RegKeys(1)
         Assert.Equal(RegistryHive.CurrentUser, objKey.RegHive)
+        Assert.Equal(strKey.ToLower, objKey.Path.ToLower)
         Assert.True(objKey.Recursive)
         Assert.Equal(SHACheckSum(objKey.Value), objKey.Checksum)
         Assert.Contains("\sub", objKey.Value)
-        Assert.Equal("key", objForm.tvObj.Nodes(3).Nodes(0).Text)
+        Assert.Equal({"tests", "picked"}, objForm.tvObj.Nodes(3).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
     End Sub
 
     <Fact>

@@ -492,8 +492,6 @@ Public Class frmEdit
                             'HKU
                             objRegKey = Registry.Users.OpenSubKey(txtRegKeyPath.Text, False)
                     End Select
-                    'Create an Barricade RegKey Item
-                    objRegKeyItem = New BarricadeItemRegKey(txtRegKeyName.Text, txtRegKeyPath.Text, objHive)
                     ' OpenSubKey returns Nothing for a missing key. Answering Yes still keeps a
                     ' key that does not exist.
                     If objRegKey Is Nothing Then
@@ -502,6 +500,8 @@ Public Class frmEdit
                         End If
                     End If
                 End If
+                'Create an Barricade RegKey Item
+                objRegKeyItem = New BarricadeItemRegKey(txtRegKeyName.Text, txtRegKeyPath.Text, objHive)
                 If objlEd = EditType.CreateNew Then
                     If Config.ObjectExist(objRegKeyItem) Then
                         MsgBox(objLocal.strEditAlreadyExist)

@@ -6,6 +6,10 @@ Imports System.Security.Permissions
 Public Class frmSelectReg
    Inherits System.Windows.Forms.Form
 
+   ' Under Mono the TreeView forgets its SelectedNode once the modal form has closed, so cmdOk_Click
+   ' keeps the node here.
+   Private objSelectedNode As TreeNode
+
    Public Sub New()
       MyBase.New()
 
@@ -63,7 +67,7 @@ Public Class frmSelectReg
       If SelectReg = Windows.Forms.DialogResult.OK Then
          ' The Tag is the hive root or a key opened in tvMain_BeforeExpand; for a key that could
          ' not be opened it is Nothing even on OK.
-         objReturnKey = CType(Me.tvMain.SelectedNode.Tag, RegistryKey)
+         objReturnKey = CType(objSelectedNode.Tag, RegistryKey)
       Else
          objReturnKey = Nothing
       End If
@@ -160,6 +164,7 @@ Public Class frmSelectReg
       If Me.tvMain.SelectedNode Is Nothing Then
          MsgBox(objLocal.strRegNoValueSelected)
       Else
+         objSelectedNode = Me.tvMain.SelectedNode
          Me.DialogResult = Windows.Forms.DialogResult.OK
       End If
    End Sub
