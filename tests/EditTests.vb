@@ -100,7 +100,11 @@ Public Class EditTests
                    objEdit.cmdRegValueHiveBrowse.PerformClick()
                End Sub,
                PickFromList(Registry.CurrentUser.Name, Sub() objEdit.cmdRegValuePathBrowse.PerformClick()),
-               PickKey(strKey, Sub() objEdit.cmdRegValueValueNameBrowse.PerformClick()),
+               PickKey(strKey, Sub()
+                                   ' Meanwhile a watcher's pass opens and closes the same key.
+                                   RegKeyExist(RegistryHive.CurrentUser, objEdit.txtRegValuePath.Text)
+                                   objEdit.cmdRegValueValueNameBrowse.PerformClick()
+                               End Sub),
                PickFromList("Colour", Sub() objEdit.cmdOk.PerformClick()))
         objForm.mnuContextAddRegValue.PerformClick()
 

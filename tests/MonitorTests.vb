@@ -25,6 +25,7 @@ Public Class MonitorTests
         Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
         Dim objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
         objKey.SetValue("Colour", "blue")
+        objKey.Close()
 
         ' A wildcard path needs a root without wildcards; under MONO_IOMAP "\.\" is the file system's root.
         Dim strPattern As String = "\." & strLogs.Replace("/", "\") & "\*.txt"
@@ -34,22 +35,26 @@ Public Class MonitorTests
         objFolder.Checksum = SHACheckSum(objFolder.Value)
         Dim objValue As New BarricadeItemRegValue("colour", strKey, RegistryHive.CurrentUser, "Colour")
         objValue.Checksum = SHACheckSum(objValue.Value)
+        Dim objWildValue As New BarricadeItemRegValue("any colour", strKey.Replace("Tests\", "T*\"), RegistryHive.CurrentUser, "Colour")
+        objWildValue.Checksum = SHACheckSum(objWildValue.Value)
         Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
         objRegKey.Checksum = SHACheckSum(objRegKey.Value)
 
-        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objRegKey)
+        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objWildValue, objRegKey)
         WaitFor(Function() False, 5)
         Assert.Equal({0, 0, 0, 0}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
 
         File.AppendAllText(strFile, "two")
         File.WriteAllText(Path.Combine(strLogs, "2.txt"), "2")
         File.WriteAllText(Path.Combine(strWatched, "new.txt"), "")
-        objKey.SetValue("Colour", "red")
-        objKey.CreateSubKey("Sub")
+        ' Another program changes the value and adds a value name to the key.
+        Dim strScript As String = Path.Combine(strFolder, "change.cs")
+        File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.Close();")
+        Assert.True(Process.Start("csharp", strScript).WaitForExit(20000))
 
-        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 1 AndAlso Count(objForm, 3) = 1))
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 2 AndAlso Count(objForm, 3) = 1))
         WaitFor(Function() False, 5)
-        Assert.Equal({2, 1, 1, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+        Assert.Equal({2, 1, 2, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
         Assert.Equal(objForm.mainIconAlarm.Text, objForm.mainIcon.Text)
         Assert.Contains("Файл: logs", objForm.GetChangesString)
     End Sub

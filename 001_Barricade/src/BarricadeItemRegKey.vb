@@ -133,6 +133,7 @@ Public Class BarricadeItemRegKey
                 For Each strValueName In strData
                     strText = strText & strName & "\" & LCase(strValueName)
                 Next
+                regKey.Close()
             Next
 
 
@@ -174,6 +175,7 @@ Public Class BarricadeItemRegKey
             If (regKey Is Nothing) = False Then
                 strSubKeys = regKey.GetSubKeyNames()
                 strData = regKey.GetValueNames()
+                regKey.Close()
 
                 For Each strSubKey In strSubKeys
                     If blnRecursive Then

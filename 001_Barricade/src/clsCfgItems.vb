@@ -354,6 +354,7 @@ End Class
                     strReturn &= CStr(objKey.GetValue(strValueName))
                 End If
             End If
+            If Not objKey Is Nothing Then objKey.Close()
         Next
 
         If strReturn Is Nothing OrElse strReturn.Trim.Length = 0 Then

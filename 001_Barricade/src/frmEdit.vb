@@ -245,6 +245,7 @@ Public Class frmEdit
         'setup view
         ShowPanel(panelRegKey)
         objReturnc = Me.ShowDialog
+        If Not txtRegKeyPath.Tag Is Nothing Then CType(txtRegKeyPath.Tag, RegistryKey).Close()
         If objReturnc = DialogResult.OK Then
             With objlEditRegKey
                 .Name = txtRegKeyName.Text
@@ -349,6 +350,7 @@ Public Class frmEdit
         'setup view
         ShowPanel(panelRegValue)
         ObjReturnc = Me.ShowDialog
+        If Not txtRegValuePath.Tag Is Nothing Then CType(txtRegValuePath.Tag, RegistryKey).Close()
         If ObjReturnc = DialogResult.OK Then
             With objlEditRegValue
                 .Name = txtRegValueName.Text
@@ -498,6 +500,8 @@ Public Class frmEdit
                         If MsgBox(objLocal.strEditNoRegKey, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                             Exit Sub
                         End If
+                    Else
+                        objRegKey.Close()
                     End If
                 End If
                 'Create an Barricade RegKey Item
@@ -557,6 +561,8 @@ Public Class frmEdit
                         If MsgBox(objLocal.strEditNoRegKey, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                             Exit Sub
                         End If
+                    Else
+                        objRegKey.Close()
                     End If
 
                     'We check for this item by Reading the registry key and looking for it specifically.
@@ -798,6 +804,7 @@ Public Class frmEdit
             ' and start 0, which keeps the whole name.
             intCutStart = objKey.Name.IndexOf("\") + 1
             txtRegKeyPath.Text = objKey.Name.Substring(intCutStart, objKey.Name.Length - intCutStart)
+            If Not txtRegKeyPath.Tag Is Nothing Then CType(txtRegKeyPath.Tag, RegistryKey).Close()
             ' Kept so a later browse passes this key back to SelectReg.
             txtRegKeyPath.Tag = objKey
             If txtRegKeyName.Text.Trim.Length = 0 Then
@@ -902,6 +909,7 @@ Public Class frmEdit
         If Not (objKey Is Nothing) Then
             intCutStart = objKey.Name.IndexOf("\") + 1
             txtRegValuePath.Text = objKey.Name.Substring(intCutStart, objKey.Name.Length - intCutStart)
+            If Not txtRegValuePath.Tag Is Nothing Then CType(txtRegValuePath.Tag, RegistryKey).Close()
             ' This Tag is what the value-name browser lists values from. Typing a path by hand
             ' does not update it.
             txtRegValuePath.Tag = objKey
@@ -929,9 +937,11 @@ Public Class frmEdit
         End If
 
         'Second grab the set of strings that match the regKey in ValueNames.
+        objKey = OpenRegKey(objKey.Name)
         For Each strValue In objKey.GetValueNames()
             objList.Add(strValue)
         Next
+        objKey.Close()
 
         'Third Verify there's at least one value
         If objList.Count = 0 Then

@@ -71,7 +71,17 @@ Public Class frmSelectReg
       Else
          objReturnKey = Nothing
       End If
+      CloseKeys(Me.tvMain.Nodes, objReturnKey)
    End Function
+
+
+   ' Closes the keys that the nodes hold, all but the one handed back to the caller.
+   Private Sub CloseKeys(ByVal objNodes As TreeNodeCollection, ByVal objKeep As RegistryKey)
+      For Each objNode As TreeNode In objNodes
+         If Not objNode.Tag Is Nothing AndAlso Not objNode.Tag Is objKeep Then CType(objNode.Tag, RegistryKey).Close()
+         CloseKeys(objNode.Nodes, objKeep)
+      Next
+   End Sub
 
 
    Public Sub FillLv(ByVal objHive As RegistryHive)
@@ -119,6 +129,7 @@ Public Class frmSelectReg
       If e.Node.Nodes.Count = 1 And _
          CType(e.Node.Nodes(0).Text, String) = "DUMMY_NODE" Then
          e.Node.Nodes.Clear()
+         objTempKey = OpenRegKey(objTempKey.Name)
          ' Сначала обзовём узлы точно так же, как и подключи выбранного ключа
          For Each strNextKeyName As String In objTempKey.GetSubKeyNames
             objTempNode = New TreeNode(strNextKeyName)
@@ -145,6 +156,7 @@ Public Class frmSelectReg
                e.Node.Nodes.Add(objTempNode)
             End Try
          Next
+         objTempKey.Close()
       End If
    End Sub
 
@@ -200,6 +212,7 @@ Public Class frmSelectReg
 
    Private Sub mnuContextRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
                                        Handles mnuContextRefresh.Click
+      CloseKeys(Me.tvMain.SelectedNode.Nodes, Nothing)
       Me.tvMain.SelectedNode.Nodes.Clear()
       Me.tvMain.SelectedNode.Nodes.Add("DUMMY_NODE")
       If Me.tvMain.SelectedNode.IsExpanded Then Me.tvMain.SelectedNode.Expand()

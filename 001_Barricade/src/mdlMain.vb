@@ -15,7 +15,7 @@ Module mdlMain
     Public objLocal As BarricadeLocalize
 
     ''' <summary>
-    ''' Identifies one registry value: the open key that holds it plus the value name. objHive
+    ''' Identifies one registry value: the key that holds it plus the value name. objHive
     ''' records which root the key came from.
     ''' </summary>
     Public Structure RegItem
@@ -158,6 +158,19 @@ Module mdlMain
     End Function
 
     ''' <summary>
+    ''' Opens read-only the key of this full name, or returns the hive root of a root's name. Under
+    ''' Mono a key stops working once another handle on the same key is closed, as the watchers do
+    ''' after each pass, so the dialogs open a key that they keep again before they read it.
+    ''' </summary>
+    Public Function OpenRegKey(ByVal strName As String) As RegistryKey
+        For Each objRoot As RegistryKey In New RegistryKey() {Registry.ClassesRoot, Registry.CurrentUser, Registry.LocalMachine, Registry.Users, Registry.CurrentConfig, Registry.DynData, Registry.PerformanceData}
+            If strName = objRoot.Name Then Return objRoot
+            If strName.StartsWith(objRoot.Name & "\") Then Return objRoot.OpenSubKey(strName.Substring(objRoot.Name.Length + 1), False)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' True when the subkey opens read-only under the given hive.
     ''' </summary>
     Public Function RegKeyExist(ByVal objHive As RegistryHive, ByVal strPath As String) As Boolean
@@ -186,6 +199,7 @@ Module mdlMain
         If objKey Is Nothing Then
             Return False
         Else
+            objKey.Close()
             Return True
         End If
     End Function
@@ -218,6 +232,7 @@ Module mdlMain
 
         If Not objKey Is Nothing Then
             strValueNames = objKey.GetValueNames
+            objKey.Close()
 
             For Each strValue As String In strValueNames
                 ' Value names are compared case-insensitively.
@@ -357,7 +372,8 @@ Module mdlMain
     ''' <summary>
     ''' Walks the path one segment per level and matches subkey names with Like after lowering both.
     ''' Besides "*" and "?", "#" and "[...]" also act as patterns. Keys that fail to open are
-    ''' skipped. The returned keys are left open for the caller.
+    ''' skipped. The keys of each level are closed once their subkeys are open; the returned keys
+    ''' are left open, and the caller closes them.
     ''' </summary>
     Public Function GetRegKeys(ByVal objHive As Microsoft.Win32.RegistryHive, ByVal strPath As String) As ArrayList
         Dim arrKeysReturn As New ArrayList
@@ -413,6 +429,7 @@ Module mdlMain
                         End Try
                     End If
                 Next
+                objKey.Close()
             Next
 
             arrKeysReturn.Clear()
@@ -428,7 +445,7 @@ Module mdlMain
 
     ''' <summary>
     ''' Returns one RegItem for each matching value name in every matching key. Names are sorted
-    ''' within each key, and each item holds its open key.
+    ''' within each key, and each item holds its key, closed once its value names are read.
     ''' </summary>
     Public Function GetRegValues(ByVal objHive As Microsoft.Win32.RegistryHive, ByVal strPath As String, ByVal strValue As String) As ArrayList
         Dim arrKeys As ArrayList
@@ -460,6 +477,7 @@ Module mdlMain
                     arrValues.Add(Value)
                 End If
             Next
+            objKey.Close()
         Next
 
         Return arrValues
