@@ -57,20 +57,25 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Root indexes follow the same 0 to 3 order that FillList uses. Only the first matching node
-    ''' is removed.
+    ''' The index of the item's category root, in the same 0 to 3 order that FillList uses.
+    ''' </summary>
+    Private Function CategoryIndex(ByVal objItem As Object) As Integer
+        If TypeOf (objItem) Is BarricadeItemFile Then
+            Return 0
+        ElseIf TypeOf (objItem) Is BarricadeItemFolder Then
+            Return 1
+        ElseIf TypeOf (objItem) Is BarricadeItemRegValue Then
+            Return 2
+        ElseIf TypeOf (objItem) Is BarricadeItemRegKey Then
+            Return 3
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Only the first matching node is removed.
     ''' </summary>
     Public Sub RemoveFromTv(ByVal objTv As TreeView, ByVal objItem As Object)
-        Dim lngIndex As Integer
-        If TypeOf (objItem) Is BarricadeItemFile Then
-            lngIndex = 0
-        ElseIf TypeOf (objItem) Is BarricadeItemFolder Then
-            lngIndex = 1
-        ElseIf TypeOf (objItem) Is BarricadeItemRegValue Then
-            lngIndex = 2
-        ElseIf TypeOf (objItem) Is BarricadeItemRegKey Then
-            lngIndex = 3
-        End If
+        Dim lngIndex As Integer = CategoryIndex(objItem)
 
         Dim objNode As TreeNode
         For Each objNode In objTv.Nodes(lngIndex).Nodes
@@ -88,16 +93,7 @@ Partial Public Class frmMain
     ''' handed to the tree's own thread.
     ''' </summary>
     Public Sub AddToTv(ByVal objTv As TreeView, ByVal objItem As Object)
-        Dim lngIndex As Integer
-        If TypeOf (objItem) Is BarricadeItemFile Then
-            lngIndex = 0
-        ElseIf TypeOf (objItem) Is BarricadeItemFolder Then
-            lngIndex = 1
-        ElseIf TypeOf (objItem) Is BarricadeItemRegValue Then
-            lngIndex = 2
-        ElseIf TypeOf (objItem) Is BarricadeItemRegKey Then
-            lngIndex = 3
-        End If
+        Dim lngIndex As Integer = CategoryIndex(objItem)
 
         Dim objNode As TreeNode
         For Each objNode In objTv.Nodes(lngIndex).Nodes
