@@ -18,6 +18,8 @@ Public Class LangTests
         Assert.Equal({"English", "Русский"}, objForm.cboNewLang.Items.Cast(Of String).OrderBy(Function(s) s))
         Assert.Equal("Sample Software", objForm.lblLangInfo.Text)
         Assert.True(objForm.cmdOk.Enabled)
+        objForm.Close()
+        Application.DoEvents()
     End Sub
 
     <Fact>
@@ -28,6 +30,8 @@ Public Class LangTests
 
         Assert.False(objForm.cboNewLang.Enabled)
         Assert.False(objForm.cmdOk.Enabled)
+        objForm.Close()
+        Application.DoEvents()
     End Sub
 
     <Fact>
@@ -37,13 +41,13 @@ Public Class LangTests
         Dim strRussian As String = File.ReadAllText(strConfig)
 
         Dim objProcess As Process = StartProgram(strFolder, "BarricadeLang.exe")
-        XDo("key Escape")
+        XDo("search --sync --onlyvisible --name Barricade$ windowfocus key Escape")
         Assert.True(objProcess.WaitForExit(10000))
         Assert.Equal(strRussian, File.ReadAllText(strConfig))
         Assert.False(File.Exists(strConfig & ".bak"))
 
         objProcess = StartProgram(strFolder, "BarricadeLang.exe")
-        XDo("key Return")
+        XDo("search --sync --onlyvisible --name Barricade$ windowfocus key Return")
         Assert.True(objProcess.WaitForExit(10000))
         Assert.Equal(strRussian, File.ReadAllText(strConfig & ".bak"))
         Assert.Equal(File.ReadAllText(Path.Combine(strFolder, "lng", "English.config")), File.ReadAllText(strConfig))
