@@ -37,10 +37,12 @@ Public Class MonitorTests
         objValue.Checksum = SHACheckSum(objValue.Value)
         Dim objWildValue As New BarricadeItemRegValue("any colour", strKey.Replace("Tests\", "T*\"), RegistryHive.CurrentUser, "Colour")
         objWildValue.Checksum = SHACheckSum(objWildValue.Value)
+        Dim objWildName As New BarricadeItemRegValue("colours", strKey, RegistryHive.CurrentUser, "Col*")
+        objWildName.Checksum = SHACheckSum(objWildName.Value)
         Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
         objRegKey.Checksum = SHACheckSum(objRegKey.Value)
 
-        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objWildValue, objRegKey)
+        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objWildValue, objWildName, objRegKey)
         WaitFor(Function() False, 5)
         Assert.Equal({0, 0, 0, 0}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
 
@@ -52,9 +54,9 @@ Public Class MonitorTests
         File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.Close();")
         Assert.True(Process.Start("csharp", strScript).WaitForExit(20000))
 
-        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 2 AndAlso Count(objForm, 3) = 1))
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 3 AndAlso Count(objForm, 3) = 1))
         WaitFor(Function() False, 5)
-        Assert.Equal({2, 1, 2, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+        Assert.Equal({2, 1, 3, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
         Assert.Equal(objForm.mainIconAlarm.Text, objForm.mainIcon.Text)
         Assert.Contains("Файл: logs", objForm.GetChangesString)
     End Sub

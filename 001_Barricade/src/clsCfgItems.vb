@@ -345,7 +345,10 @@ End Class
                 'Generate list of matching regvalues
                 colReturn = GetRegValues(objHive, strSubKeyPath, strValueName)
                 For Each objReturn In colReturn
-                    strReturn &= objReturn.strValue
+                    strReturn &= CStr(objReturn.objKey.GetValue(objReturn.strValue))
+                Next
+                For Each objReturn In colReturn
+                    objReturn.objKey.Close()
                 Next
             Else
                 'Open one regvalue

@@ -15,8 +15,8 @@ Module mdlMain
     Public objLocal As BarricadeLocalize
 
     ''' <summary>
-    ''' Identifies one registry value: the key that holds it plus the value name. objHive
-    ''' records which root the key came from.
+    ''' Identifies one registry value: the open key that holds it plus the value name. objHive
+    ''' records which root the key came from; the caller closes the key once the value is read.
     ''' </summary>
     Public Structure RegItem
         Public objHive As RegistryHive
@@ -445,7 +445,8 @@ Module mdlMain
 
     ''' <summary>
     ''' Returns one RegItem for each matching value name in every matching key. Names are sorted
-    ''' within each key, and each item holds its key, closed once its value names are read.
+    ''' within each key, and each item holds its open key, which the caller closes once it has read
+    ''' the values. A key where no name matches is closed here.
     ''' </summary>
     Public Function GetRegValues(ByVal objHive As Microsoft.Win32.RegistryHive, ByVal strPath As String, ByVal strValue As String) As ArrayList
         Dim arrKeys As ArrayList
@@ -461,6 +462,7 @@ Module mdlMain
         arrKeys = GetRegKeys(objHive, strPath)
 
         For Each objKey In arrKeys
+            Dim intCount As Integer = arrValues.Count
             strValues = objKey.GetValueNames
 
             Array.Sort(strValues)
@@ -477,7 +479,7 @@ Module mdlMain
                     arrValues.Add(Value)
                 End If
             Next
-            objKey.Close()
+            If arrValues.Count = intCount Then objKey.Close()
         Next
 
         Return arrValues
