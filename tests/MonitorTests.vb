@@ -26,6 +26,10 @@ Public Class MonitorTests
         Dim objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
         objKey.SetValue("Colour", "blue")
         objKey.Close()
+        Dim strGone As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        objKey = Registry.CurrentUser.CreateSubKey(strGone)
+        objKey.SetValue("Size", "small")
+        objKey.Close()
 
         ' A wildcard path needs a root without wildcards; under MONO_IOMAP "\.\" is the file system's root.
         Dim strPattern As String = "\." & strLogs.Replace("/", "\") & "\*.txt"
@@ -39,24 +43,26 @@ Public Class MonitorTests
         objWildValue.Checksum = SHACheckSum(objWildValue.Value)
         Dim objWildName As New BarricadeItemRegValue("colours", strKey, RegistryHive.CurrentUser, "Col*")
         objWildName.Checksum = SHACheckSum(objWildName.Value)
+        Dim objGone As New BarricadeItemRegValue("gone", strGone, RegistryHive.CurrentUser, "Si*")
+        objGone.Checksum = SHACheckSum(objGone.Value)
         Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
         objRegKey.Checksum = SHACheckSum(objRegKey.Value)
 
-        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objValue, objWildValue, objWildName, objRegKey)
+        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objGone, objValue, objWildValue, objWildName, objRegKey)
         WaitFor(Function() False, 5)
         Assert.Equal({0, 0, 0, 0}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
 
         File.AppendAllText(strFile, "two")
         File.WriteAllText(Path.Combine(strLogs, "2.txt"), "2")
         File.WriteAllText(Path.Combine(strWatched, "new.txt"), "")
-        ' Another program changes the value and adds a value name to the key.
+        ' Another program changes the value, adds a value name to the key and deletes the key that "gone" watches.
         Dim strScript As String = Path.Combine(strFolder, "change.cs")
-        File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.Close();")
+        File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.Close(); Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(@""" & strGone & """);")
         Assert.True(Process.Start("csharp", strScript).WaitForExit(20000))
 
-        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 3 AndAlso Count(objForm, 3) = 1))
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 4 AndAlso Count(objForm, 3) = 1))
         WaitFor(Function() False, 5)
-        Assert.Equal({2, 1, 3, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+        Assert.Equal({2, 1, 4, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
         Assert.Equal(objForm.mainIconAlarm.Text, objForm.mainIcon.Text)
         Assert.Contains("Файл: logs", objForm.GetChangesString)
     End Sub

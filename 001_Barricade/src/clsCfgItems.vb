@@ -324,7 +324,7 @@ End Class
                 Case Microsoft.Win32.RegistryHive.PerformanceData : objRoot = Microsoft.Win32.Registry.PerformanceData.OpenSubKey(strKeyPath, False)
                 Case Microsoft.Win32.RegistryHive.Users : objRoot = Microsoft.Win32.Registry.Users.OpenSubKey(strKeyPath, False)
             End Select
-            ' A Nothing entry may be added here; the plain value-name branch skips it.
+            ' A Nothing entry may be added here; neither value-name branch reads it, so a missing key adds nothing.
             colRoots.Add(objRoot)
         End If
 
@@ -334,7 +334,7 @@ End Class
         Dim colReturn As ArrayList
         Dim strSubKeyPath As String
         For Each objKey In colRoots
-            If HasWildcards(strValueName) Then
+            If HasWildcards(strValueName) AndAlso Not objKey Is Nothing Then
                 'Calculate subkey path
                 intindex = objKey.Name.IndexOf("\") + 1
                 strSubKeyPath = objKey.Name.Substring(intindex, objKey.Name.Length - intindex)
