@@ -25,6 +25,7 @@ Public Class MonitorTests
         Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
         Dim objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
         objKey.SetValue("Colour", "blue")
+        objKey.SetValue("Blob", New Byte() {1, 2}, RegistryValueKind.Binary)
         objKey.Close()
         Dim strGone As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
         objKey = Registry.CurrentUser.CreateSubKey(strGone)
@@ -45,10 +46,15 @@ Public Class MonitorTests
         objWildName.Checksum = SHACheckSum(objWildName.Value)
         Dim objGone As New BarricadeItemRegValue("gone", strGone, RegistryHive.CurrentUser, "Si*")
         objGone.Checksum = SHACheckSum(objGone.Value)
+        ' The data of a binary value is an array.
+        Dim objBlob As New BarricadeItemRegValue("blob", strKey, RegistryHive.CurrentUser, "Blob")
+        objBlob.Checksum = SHACheckSum(objBlob.Value)
         Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
         objRegKey.Checksum = SHACheckSum(objRegKey.Value)
+        ' A wildcard path on a drive that is not there matches nothing, and the files after it are still watched.
+        Dim objDrive As New BarricadeItemFile("drive", "C:\nosuch\*.txt")
 
-        Dim objForm As frmMain = StartMain(WatchedFile("a", strFile), objPattern, objFolder, objGone, objValue, objWildValue, objWildName, objRegKey)
+        Dim objForm As frmMain = StartMain(objDrive, WatchedFile("a", strFile), objPattern, objFolder, objBlob, objGone, objValue, objWildValue, objWildName, objRegKey)
         WaitFor(Function() False, 5)
         Assert.Equal({0, 0, 0, 0}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
 
@@ -57,14 +63,28 @@ Public Class MonitorTests
         File.WriteAllText(Path.Combine(strWatched, "new.txt"), "")
         ' Another program changes the value, adds a value name to the key and deletes the key that "gone" watches.
         Dim strScript As String = Path.Combine(strFolder, "change.cs")
-        File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.Close(); Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(@""" & strGone & """);")
+        File.WriteAllText(strScript, "var k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(@""" & strKey & """, true); k.SetValue(""Colour"", ""red""); k.SetValue(""Size"", ""1""); k.SetValue(""Blob"", new byte[] {1, 3}); k.Close(); Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(@""" & strGone & """);")
         Assert.True(Process.Start("csharp", strScript).WaitForExit(20000))
 
-        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 4 AndAlso Count(objForm, 3) = 1))
+        Assert.True(WaitFor(Function() Count(objForm, 0) = 2 AndAlso Count(objForm, 1) = 1 AndAlso Count(objForm, 2) = 5 AndAlso Count(objForm, 3) = 1))
         WaitFor(Function() False, 5)
-        Assert.Equal({2, 1, 4, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
+        Assert.Equal({2, 1, 5, 1}, Enumerable.Range(0, 4).Select(Function(i) Count(objForm, i)))
         Assert.Equal(objForm.mainIconAlarm.Text, objForm.mainIcon.Text)
         Assert.Contains("Файл: logs", objForm.GetChangesString)
+    End Sub
+
+    <Fact>
+    Public Sub ARecursiveWildcardKeyReadsEachMatchedKeyOnce()
+        Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        Registry.CurrentUser.CreateSubKey(strKey & "\A\X").Close()
+        Registry.CurrentUser.CreateSubKey(strKey & "\B\X").Close()
+        Dim objRegKey As New BarricadeItemRegKey("keys", strKey & "\*", RegistryHive.CurrentUser)
+        objRegKey.Recursive = True
+
+        Dim strValue As String = objRegKey.Value.ToLower
+        ' Each key's own subkey shows once: the text splits into two parts at it.
+        Assert.Equal(2, Split(strValue, "\a\x").Length)
+        Assert.Equal(2, Split(strValue, "\b\x").Length)
     End Sub
 
     <Fact>

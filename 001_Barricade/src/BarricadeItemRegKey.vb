@@ -123,9 +123,10 @@ Public Class BarricadeItemRegKey
 
                 For Each strSubKey In strSubKeys
                     If blnRecursive Then
-                        ' The recursive call passes the wildcard path plus the subkey name, so
-                        ' each level is resolved again through GetRegKeys.
-                        strText = strText & ReadRegKey(objHive, strKeyPath & "\" & strSubKey, True)
+                        ' The recursive call passes this matched key's own path plus the subkey
+                        ' name, so each subkey is read once, even when other matched keys have a
+                        ' subkey of the same name.
+                        strText = strText & ReadRegKey(objHive, strName & "\" & strSubKey, True)
                     Else
                         strText = strText & LCase(strName & "\" & strSubKey)
                     End If

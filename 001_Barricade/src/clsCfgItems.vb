@@ -345,7 +345,7 @@ End Class
                 'Generate list of matching regvalues
                 colReturn = GetRegValues(objHive, strSubKeyPath, strValueName)
                 For Each objReturn In colReturn
-                    strReturn &= CStr(objReturn.objKey.GetValue(objReturn.strValue))
+                    strReturn &= ValueText(objReturn.objKey.GetValue(objReturn.strValue))
                 Next
                 For Each objReturn In colReturn
                     objReturn.objKey.Close()
@@ -354,7 +354,7 @@ End Class
                 'Open one regvalue
                 If Not objKey Is Nothing Then
                     ' CStr turns a missing value into an empty string, so it adds nothing.
-                    strReturn &= CStr(objKey.GetValue(strValueName))
+                    strReturn &= ValueText(objKey.GetValue(strValueName))
                 End If
             End If
             If Not objKey Is Nothing Then objKey.Close()
@@ -365,6 +365,15 @@ End Class
         Else
             Return strReturn
         End If
+    End Function
+
+    ''' <summary>
+    ''' A binary or multi-string value is an array, which CStr cannot convert, so its items are
+    ''' joined with spaces.
+    ''' </summary>
+    Private Function ValueText(ByVal objValue As Object) As String
+        If TypeOf objValue Is Array Then Return Join(CType(objValue, IEnumerable).Cast(Of Object).Select(Function(o) CStr(o)).ToArray)
+        Return CStr(objValue)
     End Function
 
     Public Function ReadRegValue2(ByVal objHive As Microsoft.Win32.RegistryHive, ByVal strKeyPath As String, ByVal strValueName As String, ByRef strReturn As String) As ReturnInfo

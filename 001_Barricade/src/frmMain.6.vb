@@ -289,13 +289,12 @@ Partial Public Class frmMain
                     Next
                 End If
 
-                ' The sleep sits inside the Try, so an exception anywhere in the pass skips it and
-                ' the next pass starts at once. The empty Catch keeps the thread looping after any
-                ' failure.
-                Thread.Sleep(2000)
+                ' The empty Catch keeps the thread looping after any failure. The sleep follows
+                ' the Try, so a pass that fails still waits before the next one.
             Catch
 
             End Try
+            Thread.Sleep(2000)
         End While
     End Sub
 
@@ -322,10 +321,10 @@ Partial Public Class frmMain
                     Next
                 End If
 
-                Thread.Sleep(2000)
             Catch
 
             End Try
+            Thread.Sleep(2000)
         End While
     End Sub
 
@@ -351,10 +350,10 @@ Partial Public Class frmMain
                     Next
                 End If
 
-                Thread.Sleep(2000)
             Catch
 
             End Try
+            Thread.Sleep(2000)
         End While
     End Sub
 
@@ -380,10 +379,10 @@ Partial Public Class frmMain
                     Next
                 End If
 
-                Thread.Sleep(2000)
             Catch
 
             End Try
+            Thread.Sleep(2000)
         End While
     End Sub
 

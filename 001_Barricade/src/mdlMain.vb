@@ -275,6 +275,8 @@ Module mdlMain
         If blnServer Then
             intPos = strPath.IndexOf("\", 3)
             intCount = strPath.IndexOf("\", intPos + 1)
+            ' A path that ends at the share has no backslash after it, so one is added.
+            If intCount = -1 Then strPath &= "\" : intCount = strPath.Length - 1
 
             strRemFolder = strPath.Substring(intCount + 1, strPath.Length - (intCount + 1))
             strFolder = Split(strRemFolder, "\")
@@ -299,7 +301,13 @@ Module mdlMain
                 arrFoldersNext.Clear()
 
                 For Each strPathThisRun In arrFoldersReturn
-                    strGetDir = Directory.GetDirectories(strPathThisRun, strFirstFolder)
+                    ' A folder that cannot be listed, such as the root of a missing drive, matches
+                    ' nothing, as GetRegKeys skips a key that does not open.
+                    Try
+                        strGetDir = Directory.GetDirectories(strPathThisRun, strFirstFolder)
+                    Catch
+                        strGetDir = New String() {}
+                    End Try
 
                     For Each strDir In strGetDir
                         arrFoldersNext.Add(strDir)
@@ -519,6 +527,8 @@ Module mdlMain
         If blnServer Then
             intPos = strPath.IndexOf("\", 3)
             intCount = strPath.IndexOf("\", intPos + 1)
+            ' A path that ends at the share has no backslash after it, so one is added.
+            If intCount = -1 Then strPath &= "\" : intCount = strPath.Length - 1
 
             strRemFolder = strPath.Substring(intCount + 1, strPath.Length - (intCount + 1))
             strFolder = Split(strRemFolder, "\")
