@@ -150,6 +150,44 @@ Public Class EditTests
     End Sub
 
     <Fact>
+    Public Sub EditingARegistryKeyOpensTheTreeOnThatKey()
+        Dim strKey As String = "Software\BarricadeTests\" & Guid.NewGuid.ToString("N")
+        Registry.CurrentUser.CreateSubKey(strKey & "\Sub").Close()
+        Dim objForm As frmMain = StartMain(New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser))
+        objForm.tvObj.SelectedNode = objForm.tvObj.Nodes(3).Nodes(0)
+        Dim objEdit As frmEdit = Nothing
+        Dim strSelected As String = Nothing
+        Dim blnPopup As Boolean
+
+        Dim texts As List(Of String) = Answer(
+            Sub(f)
+                objEdit = f
+                objEdit.cmdRegKeyBrowse.PerformClick()
+            End Sub,
+            Sub(f)
+                Dim objSelect As frmSelectReg = f
+                Dim objNode As TreeNode = objSelect.tvMain.SelectedNode
+                If objNode IsNot Nothing Then strSelected = objNode.FullPath
+                ' The context menu opens after a click on no node.
+                objSelect.tvMain.SelectedNode = Nothing
+                Try
+                    CallPrivate(objSelect, "mnuContext_Popup", objSelect.mnuContext, EventArgs.Empty)
+                    blnPopup = True
+                Catch
+                End Try
+                objSelect.tvMain.SelectedNode = objNode
+                If objNode Is Nothing Then objSelect.DialogResult = DialogResult.Cancel Else objSelect.cmdOk.PerformClick()
+                AfterClose(f, Sub() objEdit.cmdOk.PerformClick())
+            End Sub)
+        objForm.mnuContextEdit.PerformClick()
+
+        Assert.Empty(texts)
+        Assert.Equal(LCase(Registry.CurrentUser.Name & "\" & strKey), LCase(strSelected))
+        Assert.True(blnPopup)
+        Assert.Equal(strKey.ToLower, Config.RegKeys(0).Path.ToLower)
+    End Sub
+
+    <Fact>
     Public Sub DoubleClickEditsTheItemInPlace()
         Dim strFile As String = Path.Combine(NewFolder, "a.txt")
         Dim objForm As frmMain = StartMain(New BarricadeItemFile("a", strFile))

@@ -52,6 +52,8 @@ Public Class frmSelectReg
                      ' calling it after Expand() never loads a branch twice, and it still loads
                      ' when Expand() raised no event.
                      Me.tvMain_BeforeExpand(Me.tvMain, New TreeViewCancelEventArgs(objNodeLv, False, TreeViewAction.Expand))
+                     ' Each matched level is selected, so the last one, the key itself, stays selected.
+                     Me.tvMain.SelectedNode = objNodeLv
                      objColLv = objNodeLv.Nodes
                      Exit For
                   Else
@@ -185,8 +187,8 @@ Public Class frmSelectReg
 #Region " Контекстные действия с реестром "
    Private Sub mnuContext_Popup(ByVal sender As Object, ByVal e As System.EventArgs) _
                                 Handles mnuContext.Popup
-      ' The count includes a not yet loaded DUMMY_NODE.
-      If Me.tvMain.SelectedNode.Nodes.Count > 0 Then
+      ' The count includes a not yet loaded DUMMY_NODE. A click on no node leaves no selection.
+      If Not Me.tvMain.SelectedNode Is Nothing AndAlso Me.tvMain.SelectedNode.Nodes.Count > 0 Then
          Me.mnuContextExpand.Enabled = Not Me.tvMain.SelectedNode.IsExpanded
          Me.mnuContextCollapse.Enabled = Me.tvMain.SelectedNode.IsExpanded
          Me.mnuContextRefresh.Enabled = True
