@@ -206,11 +206,14 @@ Public Class XPMenuItem
         If Me.WindowMenu Then
             ' Top-level items fill the full width with the Control colour. Drop-down items leave
             ' the left 24 pixels for DrawSideBar.
+            clearBrush.Dispose()
             clearBrush = CType(SystemBrushes.Control, SolidBrush)
             clearRect.X -= 24
             clearRect.Width += 24
         End If
         e.Graphics.FillRectangle(clearBrush, clearRect)
+        ' The system brush is shared and stays; only the brush made here is disposed.
+        If Not Me.WindowMenu Then clearBrush.Dispose()
     End Sub
 
     ' Рисует боковую полосу меню
@@ -220,6 +223,7 @@ Public Class XPMenuItem
         ' The 24-pixel width matches the strip that ClearBackGround leaves unpainted.
         e.Graphics.FillRectangle(sideBrush, _
            New Rectangle(e.Bounds.X, e.Bounds.Y, 24, e.Bounds.Height))
+        sideBrush.Dispose()
     End Sub
 
     ' Рисует выделенный элемент меню
@@ -239,6 +243,8 @@ Public Class XPMenuItem
             e.Graphics.DrawRectangle(hilitePen, New Rectangle(e.Bounds.X, _
                e.Bounds.Y, e.Bounds.Width - 1, e.Bounds.Height - 1))
         End If
+        hiliteBrush.Dispose()
+        hilitePen.Dispose()
     End Sub
 
     ' Рисует текст меню

@@ -81,12 +81,15 @@ Public Class clsCfg
     ''' (Encoding.Default).
     ''' </summary>
     Public Function Save(ByVal strPath As String) As Exception
+        Dim xTw As Xml.XmlTextWriter
         Try
             Dim x As New XmlSerializer(Me.GetType)
-            Dim xTw As New Xml.XmlTextWriter(strPath, Text.Encoding.Default)
+            xTw = New Xml.XmlTextWriter(strPath, Text.Encoding.Default)
             x.Serialize(xTw, Me)
             xTw.Close()
         Catch ex As Exception
+            ' The writer is closed when writing failed after it had opened the file.
+            If Not xTw Is Nothing Then xTw.Close()
             Return ex
         End Try
         Return Nothing

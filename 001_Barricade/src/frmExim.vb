@@ -173,7 +173,13 @@ Public Class frmExim
                     ' for another path.
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 Else
-                    MsgBox(objLocal.strSavingProblem & ControlChars.NewLine & "[" & objExep.Message & "]", MsgBoxStyle.Critical Or MsgBoxStyle.AbortRetryIgnore)
+                    ' Abort closes the dialog, Retry saves again and Ignore leaves the dialog open.
+                    Select Case MsgBox(objLocal.strSavingProblem & ControlChars.NewLine & "[" & objExep.Message & "]", MsgBoxStyle.Critical Or MsgBoxStyle.AbortRetryIgnore)
+                        Case MsgBoxResult.Abort
+                            Me.DialogResult = Windows.Forms.DialogResult.Abort
+                        Case MsgBoxResult.Retry
+                            cmdOk_Click(sender, e)
+                    End Select
                 End If
             Case enumAction.Import
                 ' Each category's scanning flag is switched off only while its list is being

@@ -17,6 +17,7 @@ Partial Public Class frmSelect
     End Enum
     Public Function SelectRegItems(ByVal objSelect As ArrayList, ByVal objOpt As sOptions) As ArrayList
         'Reset Selections
+        lvMain.Items.Clear()
         lvMain.CheckBoxes = False
         lvMain.SmallImageList = ilistReg
         lblType.Text = "Выберите раздел реестра"
@@ -46,6 +47,7 @@ Partial Public Class frmSelect
     End Function
     Public Function SelectValues(ByVal objSelect As ArrayList, ByVal objOpt As sOptions) As ArrayList
         'Reset Selections
+        lvMain.Items.Clear()
         lvMain.CheckBoxes = False
         lvMain.SmallImageList = ilistValue
         lblType.Text = "Вы можете выбрать один элемент"

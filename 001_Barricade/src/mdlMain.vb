@@ -33,7 +33,7 @@ Module mdlMain
             Dim EventLogger As EventLog
             EventLogger = New EventLog("Barricade")
             EventLogger.Source = "Barricade.exe"
-            EventLogger.WriteEntry("File changed!")
+            EventLogger.WriteEntry(strText)
         End If
     End Sub
 
