@@ -149,8 +149,9 @@ Public Class frmMain
             If IO.File.Exists(strNewLang) Then
                 IO.File.Copy(strNewLang, strCurrent, True)
             End If
-        Catch
-            ' :(
+        Catch objEx As Exception
+            ' A failed copy is reported before the program ends.
+            MsgBox(objEx.Message, MsgBoxStyle.Critical)
         End Try
 
         ' Restores only when the configuration file is gone after the copy attempt. The backup is
