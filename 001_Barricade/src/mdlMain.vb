@@ -106,6 +106,8 @@ Module mdlMain
 
         Try
             oFI = System.IO.File.OpenRead(strFile)
+            ' A file too long for one buffer is hashed as it is read; a copy of it would fail alike.
+            If oFI.Length >= Integer.MaxValue Then Return Convert.ToBase64String(oSha.ComputeHash(oFI))
 
             ' ReDim takes an upper bound, so the buffer is one byte longer than the file and that
             ' last byte stays zero. It is part of the hash, so compare only against checksums made
