@@ -15,9 +15,7 @@ Public Class BarricadeArrayList
 
     Public ReadOnly Property Count() As Integer Implements ICollection.Count
         Get
-            Dim intCount As Integer
-            intCount = objArray.Count
-            Return intCount
+            Return objArray.Count
         End Get
     End Property
 

@@ -791,10 +791,9 @@ Public Class frmEdit
         Dim objKey As Microsoft.Win32.RegistryKey
         Dim objHive As Microsoft.Win32.RegistryHive
         Dim intCutStart As Integer
-        Dim objResult As DialogResult
 
         objHive = CType(txtRegKeyHive.Tag, Microsoft.Win32.RegistryHive)
-        objResult = objForm.SelectReg(objHive, objKey, CType(txtRegKeyPath.Tag, Microsoft.Win32.RegistryKey))
+        objForm.SelectReg(objHive, objKey, CType(txtRegKeyPath.Tag, Microsoft.Win32.RegistryKey))
         ' Written back after SelectReg so that a hive changed through a ByRef parameter is kept.
         txtRegKeyHive.Tag = objHive
 
@@ -900,10 +899,9 @@ Public Class frmEdit
         Dim objKey As Microsoft.Win32.RegistryKey
         Dim objHive As Microsoft.Win32.RegistryHive
         Dim intCutStart As Integer
-        Dim objResult As DialogResult
 
         objHive = CType(txtRegValueHive.Tag, Microsoft.Win32.RegistryHive)
-        objResult = objForm.SelectReg(objHive, objKey, CType(txtRegValuePath.Tag, Microsoft.Win32.RegistryKey))
+        objForm.SelectReg(objHive, objKey, CType(txtRegValuePath.Tag, Microsoft.Win32.RegistryKey))
         txtRegValueHive.Tag = objHive
 
         If Not (objKey Is Nothing) Then

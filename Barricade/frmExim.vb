@@ -58,7 +58,7 @@ Public Class frmExim
             txtConfigFilePath.Text = strFile
             ' Simulating Enter loads the file into the tree. This only works because objAction was
             ' set to Import just above; the key handler ignores Enter in any other mode.
-            txtConfigFilePath_KeyPress(txtConfigFilePath, New KeyPressEventArgs(Chr(13)))
+            txtConfigFilePath_KeyPress(txtConfigFilePath, New KeyPressEventArgs(ControlChars.Cr))
         End If
 
         Dim dlgResult As DialogResult = Me.ShowDialog
@@ -403,9 +403,7 @@ Public Class frmExim
             Dim objExp As Exception = objCfg.Load(txtConfigFilePath.Text)
 
             If Not objExp Is Nothing Then
-                Dim intTemp As MsgBoxResult
-
-                intTemp = MsgBox(objLocal.strLoadingProblem & ControlChars.NewLine & "[" & objExp.Message & "]")
+                MsgBox(objLocal.strLoadingProblem & ControlChars.NewLine & "[" & objExp.Message & "]")
 
                 Exit Sub
             End If
@@ -466,8 +464,8 @@ Public Class frmExim
     End Sub
 
     Private Sub txtConfigFilePath_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtConfigFilePath.KeyPress
-        ' Character 13 is Enter. Typing a path and pressing Enter loads it in import mode only.
-        If Asc(e.KeyChar) = 13 Then
+        ' Typing a path and pressing Enter, a carriage return, loads it in import mode only.
+        If e.KeyChar = ControlChars.Cr Then
             If objAction = enumAction.Import Then
                 LoadCfg(False)
             End If

@@ -15,12 +15,12 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub mnuContextChangesDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContextChangesDel.Click
         If tvChanges.SelectedNode.Tag Is Nothing Then
-            ' 4 + 256 is a Yes/No box with No as the default button, so pressing Enter declines. A
-            ' 7 (No) on the first box ends the action.
-            Dim intMsgBox1 As MsgBoxResult = MsgBox(objLocal.strDeleteAll & " [1]", 4 + 256)
-            If intMsgBox1 = 7 Then Exit Sub
+            ' A Yes/No box with No as the default button, so pressing Enter declines. No on the
+            ' first box ends the action.
+            Dim intMsgBox1 As MsgBoxResult = MsgBox(objLocal.strDeleteAll & " [1]", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
+            If intMsgBox1 = MsgBoxResult.No Then Exit Sub
             ' Removing a whole group needs a second Yes, and both answers are checked below.
-            Dim intMsgBox2 As MsgBoxResult = MsgBox(objLocal.strDeleteAll & " [2]", 4 + 256)
+            Dim intMsgBox2 As MsgBoxResult = MsgBox(objLocal.strDeleteAll & " [2]", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             If intMsgBox1 = vbYes And intMsgBox2 = vbYes Then
                 ' The header's position picks the list: 0 files, 1 folders, 2 registry values, 3
                 ' registry keys. Reordering the headers breaks this mapping.
@@ -81,7 +81,7 @@ Partial Public Class frmMain
             ElseIf TypeOf tvChanges.SelectedNode.Tag Is BarricadeItemRegValue Then
                 strMessage += objLocal.strRegValue & ": " & tvChanges.SelectedNode.Tag.Name & vbNewLine
             End If
-            Dim intMsgBox As MsgBoxResult = MsgBox(strMessage, 4 + 256)
+            Dim intMsgBox As MsgBoxResult = MsgBox(strMessage, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             If intMsgBox = vbYes Then
                 If TypeOf tvChanges.SelectedNode.Tag Is BarricadeItemFile Then
                     Config.System.FileScanning = False
@@ -121,9 +121,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub mnuContextChangesRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContextChangesRefresh.Click
         If tvChanges.SelectedNode.Tag Is Nothing Then
-            Dim intMsgBox1 As MsgBoxResult = MsgBox(objLocal.strRefreshAll & " [1]", 4 + 256)
-            If intMsgBox1 = 7 Then Exit Sub
-            Dim intMsgBox2 As MsgBoxResult = MsgBox(objLocal.strRefreshAll & " [2]", 4 + 256)
+            Dim intMsgBox1 As MsgBoxResult = MsgBox(objLocal.strRefreshAll & " [1]", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
+            If intMsgBox1 = MsgBoxResult.No Then Exit Sub
+            Dim intMsgBox2 As MsgBoxResult = MsgBox(objLocal.strRefreshAll & " [2]", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             If intMsgBox1 = vbYes And intMsgBox2 = vbYes Then
                 Select Case tvChanges.SelectedNode.Index
                     Case 0
@@ -186,7 +186,7 @@ Partial Public Class frmMain
             ElseIf TypeOf tvChanges.SelectedNode.Tag Is BarricadeItemRegValue Then
                 strMessage += objLocal.strRegValue & ": " & tvChanges.SelectedNode.Tag.Name & vbNewLine
             End If
-            Dim intMsgBox As MsgBoxResult = MsgBox(strMessage, 4 + 256)
+            Dim intMsgBox As MsgBoxResult = MsgBox(strMessage, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             If intMsgBox = vbYes Then
                 If TypeOf nodItem.Tag Is BarricadeItemFile Then
                     Config.System.FileScanning = False

@@ -3,10 +3,6 @@ Imports System.Threading
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' CurrentProcess must be set before this handler runs. Idle priority class makes the whole
     ''' process, including the watcher threads, yield to other programs.
@@ -77,7 +73,7 @@ Partial Public Class frmMain
             ' A bare path is accepted only when it names an existing file. Read-only and autorun
             ' are then forced off.
             If IO.File.Exists(strCommand) = True Then
-                objRetVal.ConfigFile = CType(strCommand, String)
+                objRetVal.ConfigFile = strCommand
                 objRetVal.ImportFile = Nothing
                 objRetVal.Ro = False
                 objRetVal.Autorun = False
@@ -203,9 +199,8 @@ Partial Public Class frmMain
             ' The import form's tree needs the same root nodes as the main trees before ShowImport
             ' fills it.
             BaseNodes(objEximForm.tvMain)
-            Dim objEximDialog As DialogResult
             Dim objEximText As Boolean
-            objEximDialog = objEximForm.ShowImport(objEximText, objCmd.ImportFile)
+            objEximForm.ShowImport(objEximText, objCmd.ImportFile)
         End If
 
         ' Lists are filled and the alert state is reset before any watcher thread starts.
@@ -309,8 +304,8 @@ Partial Public Class frmMain
         If tvObj.SelectedNode.Tag Is Nothing Then
             mnuContextEdit.Enabled = False
 
-            mnuContextRefresh.Enabled = CType(tvObj.SelectedNode.Nodes.Count > 0, Boolean)
-            mnuContextDelete.Enabled = CType(tvObj.SelectedNode.Nodes.Count > 0, Boolean)
+            mnuContextRefresh.Enabled = tvObj.SelectedNode.Nodes.Count > 0
+            mnuContextDelete.Enabled = tvObj.SelectedNode.Nodes.Count > 0
 
             objTitle.Text = tvObj.SelectedNode.Text
         Else
@@ -562,8 +557,8 @@ Partial Public Class frmMain
         ' Same rule as the objects menu: on a category root, the actions are enabled only when the
         ' category has entries.
         If tvChanges.SelectedNode.Tag Is Nothing Then
-            mnuContextChangesDel.Enabled = CType(tvChanges.SelectedNode.Nodes.Count > 0, Boolean)
-            mnuContextChangesRefresh.Enabled = CType(tvChanges.SelectedNode.Nodes.Count > 0, Boolean)
+            mnuContextChangesDel.Enabled = tvChanges.SelectedNode.Nodes.Count > 0
+            mnuContextChangesRefresh.Enabled = tvChanges.SelectedNode.Nodes.Count > 0
             objTitle.Text = tvChanges.SelectedNode.Text
         Else
             mnuContextChangesDel.Enabled = True

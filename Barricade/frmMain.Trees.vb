@@ -3,9 +3,6 @@ Imports Barricade.mdlMain
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations"
-#End Region
-
     Private Structure CommandLineInfo
         Public Autorun As Boolean
         Public Ro As Boolean
@@ -14,12 +11,6 @@ Partial Public Class frmMain
     End Structure
 
     Public Delegate Function NodesAddDelegate(ByVal node As TreeNode) As Integer
-
-#Region "Variables"
-#End Region
-
-#Region "Controls"
-#End Region
 
     ''' <summary>
     ''' The text is a header, a blank line, then one line per changed item, grouped as files,
@@ -380,7 +371,7 @@ Partial Public Class frmMain
         Dim ctlExim As New frmExim
 
         BaseNodes(ctlExim.tvMain)
-        Dim dlgResult As DialogResult = ctlExim.ShowExport
+        ctlExim.ShowExport()
     End Sub
 
     Private Sub mnuContextImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuContextImport.Click
@@ -389,7 +380,7 @@ Partial Public Class frmMain
 
         ' The dialog's tree gets the same base nodes as the main tree before it is shown.
         BaseNodes(ctlExim.tvMain)
-        Dim dlgResult As DialogResult = ctlExim.ShowImport(blnSaved, Nothing)
+        ctlExim.ShowImport(blnSaved, Nothing)
 
         ' The four roots are emptied before FillList refills them from Config, so the imported
         ' list replaces the shown one instead of being added to it.

@@ -45,7 +45,7 @@ Public Class frmSelectReg
          ' equal a root node's text, which FillLv sets to the hive key's Name.
          For Each strNextPath As String In strRegPath
             For Each objNodeLv In objColLv
-               If CStr(objNodeLv.Text) = strNextPath Then
+               If objNodeLv.Text = strNextPath Then
                   If objNodeLv.Nodes.Count > 0 Then
                      objNodeLv.Expand()
                      ' The handler only loads children while DUMMY_NODE is the sole child, so
@@ -129,7 +129,7 @@ Public Class frmSelectReg
       ' Удаляется ветка "DUMMY_NODE", затем добавляются реальные подветки
       ' Мы делаем это, когда пользователь первый раз развернул узел.
       If e.Node.Nodes.Count = 1 And _
-         CType(e.Node.Nodes(0).Text, String) = "DUMMY_NODE" Then
+         e.Node.Nodes(0).Text = "DUMMY_NODE" Then
          e.Node.Nodes.Clear()
          objTempKey = OpenRegKey(objTempKey.Name)
          ' Сначала обзовём узлы точно так же, как и подключи выбранного ключа

@@ -94,7 +94,6 @@ Module mdlMain
     Public Function SHACheckSumFile(ByVal strFile As String) As String
         Dim oFI As System.IO.FileStream
         Dim oSha As System.Security.Cryptography.HashAlgorithm
-        Dim oEnc As System.Text.ASCIIEncoding
 
         Dim bToHash() As Byte
         Dim bSHA() As Byte
@@ -102,7 +101,6 @@ Module mdlMain
         Threading.Thread.CurrentThread.Priority = System.Threading.ThreadPriority.Lowest
 
         oSha = System.Security.Cryptography.MD5.Create()
-        oEnc = New System.Text.ASCIIEncoding
 
         Try
             oFI = System.IO.File.OpenRead(strFile)
