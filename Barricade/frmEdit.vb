@@ -91,14 +91,14 @@ Public Class frmEdit
                     Dim objCumulative As String
 
                     For Each objFile As String In objArray
-                        objCumulative &= (SHACheckSumFile(objFile))
+                        objCumulative &= (MD5CheckSumFile(objFile))
                     Next
 
-                    .Checksum = SHACheckSum(objCumulative)
+                    .Checksum = MD5CheckSum(objCumulative)
 
                 Else
                     'No wildcards
-                    .Checksum = SHACheckSumFile(.Path)
+                    .Checksum = MD5CheckSumFile(.Path)
 
                 End If
             End With
@@ -146,7 +146,7 @@ Public Class frmEdit
                 .Name = txtFolderName.Text
                 .Path = txtFolderPath.Text
                 .Recursive = chkFolderRecursive.Checked
-                .Checksum = SHACheckSum(.Value)
+                .Checksum = MD5CheckSum(.Value)
             End With
             objReturn = objlEditFolder
         Else
@@ -254,7 +254,7 @@ Public Class frmEdit
                 ' browser before OK.
                 .RegHive = CType(txtRegKeyHive.Tag, RegistryHive)
                 .Recursive = chkRegKeyRecursive.Checked
-                .Checksum = SHACheckSum(.Value)
+                .Checksum = MD5CheckSum(.Value)
             End With
             objReturn = objlEditRegKey
         Else
@@ -357,7 +357,7 @@ Public Class frmEdit
                 .Path = txtRegValuePath.Text
                 .RegHive = CType(txtRegValueHive.Tag, RegistryHive)
                 .ValueName = txtRegValueValueName.Text
-                .Checksum = SHACheckSum(.Value)
+                .Checksum = MD5CheckSum(.Value)
             End With
             objReturn = objlEditRegValue
         Else

@@ -70,7 +70,7 @@ Public Class frmExim
         Return dlgResult
     End Function
 
-    Private Sub tvImport_BeforeCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles tvMain.BeforeCheck
+    Private Sub tvMain_BeforeCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles tvMain.BeforeCheck
     End Sub
 
     ''' <summary>
@@ -78,7 +78,7 @@ Public Class frmExim
     ''' items. Setting a child's Checked raises this event again, but the child has a Tag and stops
     ''' there.
     ''' </summary>
-    Private Sub tvImport_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvMain.AfterCheck
+    Private Sub tvMain_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvMain.AfterCheck
         If e.Node.Tag Is Nothing Then
             For Each item As TreeNode In e.Node.Nodes
                 item.Checked = e.Node.Checked
@@ -86,7 +86,7 @@ Public Class frmExim
         End If
     End Sub
 
-    Private Sub tvImport_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvMain.AfterSelect
+    Private Sub tvMain_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvMain.AfterSelect
         panelInfoFile.Visible = False
         panelInfoFolder.Visible = False
         panelInfoRegKey.Visible = False
@@ -361,7 +361,7 @@ Public Class frmExim
     ''' This selects the node under the mouse, so clicking a node's check box also shows that item's
     ''' details.
     ''' </summary>
-    Private Sub tvImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvMain.Click
+    Private Sub tvMain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvMain.Click
         With CType(sender, TreeView)
             .SelectedNode = .GetNodeAt(.PointToClient(Control.MousePosition))
         End With
@@ -472,7 +472,7 @@ Public Class frmExim
         End If
     End Sub
 
-    Private Sub cmdUpDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picUpDown.Click
+    Private Sub picUpDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picUpDown.Click
         ' The detail panel toggles between 8 pixels, which shows only the toggle strip, and 112
         ' pixels. Any other height is ignored.
         Select Case panelInfo.Height

@@ -139,11 +139,11 @@ Partial Public Class frmMain
                                 ' If no file matches, strSum stays Nothing when it is hashed.
                                 strSum = Nothing
                                 For Each strFile In arrFiles
-                                    strSum += SHACheckSumFile(strFile)
+                                    strSum += MD5CheckSumFile(strFile)
                                 Next
-                                nodChange.Tag.Checksum = SHACheckSum(strSum)
+                                nodChange.Tag.Checksum = MD5CheckSum(strSum)
                             Else
-                                nodChange.Tag.Checksum = SHACheckSumFile(nodChange.Tag.Path)
+                                nodChange.Tag.Checksum = MD5CheckSumFile(nodChange.Tag.Path)
                             End If
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
@@ -153,21 +153,21 @@ Partial Public Class frmMain
                         For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
                             ' Folders and registry items are checksummed from their Value text
                             ' rather than read from disk here.
-                            nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
+                            nodChange.Tag.Checksum = MD5CheckSum(nodChange.Tag.Value)
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
                         Config.System.FolderScanning = True
                     Case 2
                         Config.System.RegValueScanning = False
                         For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
-                            nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
+                            nodChange.Tag.Checksum = MD5CheckSum(nodChange.Tag.Value)
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
                         Config.System.RegValueScanning = True
                     Case 3
                         Config.System.RegKeyScanning = False
                         For Each nodChange As TreeNode In New ArrayList(tvChanges.SelectedNode.Nodes)
-                            nodChange.Tag.Checksum = SHACheckSum(nodChange.Tag.Value)
+                            nodChange.Tag.Checksum = MD5CheckSum(nodChange.Tag.Value)
                             RemoveFromTv(tvChanges, nodChange.Tag)
                         Next
                         Config.System.RegKeyScanning = True
@@ -197,27 +197,27 @@ Partial Public Class frmMain
                         ' strSum starts as Nothing, like any uninitialised local String.
                         Dim strFile, strSum As String
                         For Each strFile In arrFiles
-                            strSum += SHACheckSumFile(strFile)
+                            strSum += MD5CheckSumFile(strFile)
                         Next
-                        nodItem.Tag.Checksum = SHACheckSum(strSum)
+                        nodItem.Tag.Checksum = MD5CheckSum(strSum)
                     Else
-                        nodItem.Tag.Checksum = SHACheckSumFile(nodItem.Tag.Path)
+                        nodItem.Tag.Checksum = MD5CheckSumFile(nodItem.Tag.Path)
                     End If
                     RemoveFromTv(tvChanges, nodItem.Tag)
                     Config.System.FileScanning = True
                 ElseIf TypeOf nodItem.Tag Is BarricadeItemFolder Then
                     Config.System.FolderScanning = False
-                    nodItem.Tag.Checksum = SHACheckSum(nodItem.Tag.Value)
+                    nodItem.Tag.Checksum = MD5CheckSum(nodItem.Tag.Value)
                     RemoveFromTv(tvChanges, nodItem.Tag)
                     Config.System.FolderScanning = True
                 ElseIf TypeOf nodItem.Tag Is BarricadeItemRegValue Then
                     Config.System.RegValueScanning = False
-                    nodItem.Tag.Checksum = SHACheckSum(nodItem.Tag.Value)
+                    nodItem.Tag.Checksum = MD5CheckSum(nodItem.Tag.Value)
                     RemoveFromTv(tvChanges, nodItem.Tag)
                     Config.System.RegValueScanning = True
                 ElseIf TypeOf nodItem.Tag Is BarricadeItemRegKey Then
                     Config.System.RegKeyScanning = False
-                    nodItem.Tag.Checksum = SHACheckSum(nodItem.Tag.Value)
+                    nodItem.Tag.Checksum = MD5CheckSum(nodItem.Tag.Value)
                     RemoveFromTv(tvChanges, nodItem.Tag)
                     Config.System.RegKeyScanning = True
                 End If

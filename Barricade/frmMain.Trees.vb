@@ -66,10 +66,10 @@ Partial Public Class frmMain
     ''' Only the first matching node is removed.
     ''' </summary>
     Public Sub RemoveFromTv(ByVal objTv As TreeView, ByVal objItem As Object)
-        Dim lngIndex As Integer = CategoryIndex(objItem)
+        Dim intIndex As Integer = CategoryIndex(objItem)
 
         Dim objNode As TreeNode
-        For Each objNode In objTv.Nodes(lngIndex).Nodes
+        For Each objNode In objTv.Nodes(intIndex).Nodes
             If ItemsEq(objNode.Tag, objItem) Then
                 objNode.Remove()
                 ' Leaving the loop right after Remove keeps it from going on over a collection it
@@ -84,19 +84,19 @@ Partial Public Class frmMain
     ''' handed to the tree's own thread.
     ''' </summary>
     Public Sub AddToTv(ByVal objTv As TreeView, ByVal objItem As Object)
-        Dim lngIndex As Integer = CategoryIndex(objItem)
+        Dim intIndex As Integer = CategoryIndex(objItem)
 
         Dim objNode As TreeNode
-        For Each objNode In objTv.Nodes(lngIndex).Nodes
+        For Each objNode In objTv.Nodes(intIndex).Nodes
             If ItemsEq(objNode.Tag, objItem) Then Exit Sub
         Next
 
         objNode = New TreeNode(objItem.Name)
-        objNode.ImageIndex = lngIndex
-        objNode.SelectedImageIndex = lngIndex
+        objNode.ImageIndex = intIndex
+        objNode.SelectedImageIndex = intIndex
         objNode.Tag = objItem
 
-        objTv.Invoke(New NodesAddDelegate(AddressOf objTv.Nodes(lngIndex).Nodes.Add), New Object() {objNode})
+        objTv.Invoke(New NodesAddDelegate(AddressOf objTv.Nodes(intIndex).Nodes.Add), New Object() {objNode})
     End Sub
 
 #Region "Handlers"

@@ -28,58 +28,58 @@ Partial Public Class frmMain
                         ' back on afterwards, whatever it was before.
                         Config.System.FileScanning = False
 
-                        Dim TreeNode1F As TreeNode
+                        Dim nodFile As TreeNode
                         Dim strFile As String
-                        Dim intFile As String
-                        For Each TreeNode1F In tvObj.SelectedNode.Nodes
+                        Dim strSum As String
+                        For Each nodFile In tvObj.SelectedNode.Nodes
                             ' This must compute the checksum exactly as ThreadFile does for
                             ' wildcard paths. Otherwise the stored baseline never matches a stable
                             ' reading and the item stays flagged as changed.
-                            If HasWildcards(TreeNode1F.Tag.path) Then
-                                Dim strFiles As ArrayList = GetFiles(TreeNode1F.Tag.Path)
+                            If HasWildcards(nodFile.Tag.path) Then
+                                Dim strFiles As ArrayList = GetFiles(nodFile.Tag.Path)
                                 ' Reset for each node so one pattern's file checksums do not carry
                                 ' into the next.
-                                intFile = Nothing
+                                strSum = Nothing
                                 For Each strFile In strFiles
-                                    intFile = intFile & SHACheckSumFile(strFile)
+                                    strSum = strSum & MD5CheckSumFile(strFile)
                                 Next
-                                TreeNode1F.Tag.Checksum = SHACheckSum(intFile)
+                                nodFile.Tag.Checksum = MD5CheckSum(strSum)
                             Else
-                                TreeNode1F.Tag.Checksum = SHACheckSumFile(TreeNode1F.Tag.Path)
+                                nodFile.Tag.Checksum = MD5CheckSumFile(nodFile.Tag.Path)
                             End If
                             ' Accepting the current state clears this item's pending entry in the
                             ' changes tree.
-                            RemoveFromTv(tvChanges, TreeNode1F.Tag)
+                            RemoveFromTv(tvChanges, nodFile.Tag)
                         Next
                         Config.System.FileScanning = True
 
                     Case 1
                         Config.System.FolderScanning = False
 
-                        Dim TreeNode2F As TreeNode
-                        For Each TreeNode2F In tvObj.SelectedNode.Nodes
-                            TreeNode2F.Tag.Checksum = SHACheckSum(TreeNode2F.Tag.Value)
-                            RemoveFromTv(tvChanges, TreeNode2F.Tag)
+                        Dim nodFolder As TreeNode
+                        For Each nodFolder In tvObj.SelectedNode.Nodes
+                            nodFolder.Tag.Checksum = MD5CheckSum(nodFolder.Tag.Value)
+                            RemoveFromTv(tvChanges, nodFolder.Tag)
                         Next
                         Config.System.FolderScanning = True
 
                     Case 2
                         Config.System.RegValueScanning = False
 
-                        Dim TreeNode3F As TreeNode
-                        For Each TreeNode3F In tvObj.SelectedNode.Nodes
-                            TreeNode3F.Tag.Checksum = SHACheckSum(TreeNode3F.Tag.Value)
-                            RemoveFromTv(tvChanges, TreeNode3F.Tag)
+                        Dim nodRegValue As TreeNode
+                        For Each nodRegValue In tvObj.SelectedNode.Nodes
+                            nodRegValue.Tag.Checksum = MD5CheckSum(nodRegValue.Tag.Value)
+                            RemoveFromTv(tvChanges, nodRegValue.Tag)
                         Next
                         Config.System.RegValueScanning = True
 
                     Case 3
                         Config.System.RegKeyScanning = False
 
-                        Dim TreeNode4F As TreeNode
-                        For Each TreeNode4F In tvObj.SelectedNode.Nodes
-                            TreeNode4F.Tag.Checksum = SHACheckSum(TreeNode4F.Tag.Value)
-                            RemoveFromTv(tvChanges, TreeNode4F.Tag)
+                        Dim nodRegKey As TreeNode
+                        For Each nodRegKey In tvObj.SelectedNode.Nodes
+                            nodRegKey.Tag.Checksum = MD5CheckSum(nodRegKey.Tag.Value)
+                            RemoveFromTv(tvChanges, nodRegKey.Tag)
                         Next
                         Config.System.RegKeyScanning = True
 
@@ -114,34 +114,34 @@ Partial Public Class frmMain
                     RemoveFromTv(tvChanges, tnSel.Tag)
 
                     Dim strFile As String
-                    Dim intFile As String
+                    Dim strSum As String
                     If HasWildcards(tnSel.Tag.Path) Then
                         Dim strFiles As ArrayList = GetFiles(tnSel.Tag.Path)
                         For Each strFile In strFiles
-                            intFile = intFile & SHACheckSumFile(strFile)
+                            strSum = strSum & MD5CheckSumFile(strFile)
                         Next
-                        tnSel.Tag.Checksum = SHACheckSum(intFile)
+                        tnSel.Tag.Checksum = MD5CheckSum(strSum)
                     Else
-                        tnSel.Tag.Checksum = SHACheckSumFile(tnSel.Tag.Path)
+                        tnSel.Tag.Checksum = MD5CheckSumFile(tnSel.Tag.Path)
                     End If
                     Config.System.FileScanning = True
                 ElseIf TypeOf tvObj.SelectedNode.Tag Is BarricadeItemFolder Then
                     Config.System.FolderScanning = False
                     RemoveFromTv(tvChanges, tnSel.Tag)
 
-                    tnSel.Tag.Checksum = SHACheckSum(tnSel.Tag.Value)
+                    tnSel.Tag.Checksum = MD5CheckSum(tnSel.Tag.Value)
                     Config.System.FolderScanning = True
                 ElseIf TypeOf tvObj.SelectedNode.Tag Is BarricadeItemRegValue Then
                     Config.System.RegValueScanning = False
                     RemoveFromTv(tvChanges, tnSel.Tag)
 
-                    tnSel.Tag.Checksum = SHACheckSum(tnSel.Tag.Value)
+                    tnSel.Tag.Checksum = MD5CheckSum(tnSel.Tag.Value)
                     Config.System.RegValueScanning = True
                 ElseIf TypeOf tvObj.SelectedNode.Tag Is BarricadeItemRegKey Then
                     Config.System.RegKeyScanning = False
                     RemoveFromTv(tvChanges, tnSel.Tag)
 
-                    tnSel.Tag.Checksum = SHACheckSum(tnSel.Tag.Value)
+                    tnSel.Tag.Checksum = MD5CheckSum(tnSel.Tag.Value)
                     Config.System.RegKeyScanning = True
                 End If
 
@@ -261,17 +261,17 @@ Partial Public Class frmMain
                             Dim strFiles As ArrayList = GetFiles(objFile.Path)
 
                             For Each strGroup As String In strFiles
-                                strGrouping = strGrouping & SHACheckSumFile(strGroup)
+                                strGrouping = strGrouping & MD5CheckSumFile(strGroup)
                             Next
 
-                            strFile = SHACheckSum(strGrouping)
+                            strFile = MD5CheckSum(strGrouping)
                         Else
                             Dim intStart As Integer
                             Dim intEnd As Integer
                             Dim intDuration As Integer
 
                             intStart = Environment.TickCount
-                            strFile = SHACheckSumFile(objFile.Path)
+                            strFile = MD5CheckSumFile(objFile.Path)
                             intEnd = Environment.TickCount
                             intDuration = intEnd - intStart
                         End If
@@ -308,9 +308,9 @@ Partial Public Class frmMain
                     For Each objFolder As BarricadeItemFolder In Config.Folders
                         If Not Config.System.FolderScanning Then Exit For
 
-                        ' Hashed with SHACheckSum over Value, the same form the refresh handler
+                        ' Hashed with MD5CheckSum over Value, the same form the refresh handler
                         ' stores as the baseline Checksum.
-                        Dim strFolder As String = SHACheckSum(objFolder.Value)
+                        Dim strFolder As String = MD5CheckSum(objFolder.Value)
                         If strFolder = objFolder.LocalCheckSum Then
                             ' Same two-pass rule as ThreadFile: the first new reading only updates
                             ' LocalCheckSum.
@@ -341,7 +341,7 @@ Partial Public Class frmMain
                         Dim strRegValueCheckSum As String
                         ' Same two-pass rule: a new reading is reported only after it repeats on
                         ' the next pass.
-                        strRegValueCheckSum = SHACheckSum(objRegValue.Value)
+                        strRegValueCheckSum = MD5CheckSum(objRegValue.Value)
                         If strRegValueCheckSum = objRegValue.LocalCheckSum Then
                             ShowChanges(objRegValue, objRegValue.LocalCheckSum <> objRegValue.Checksum)
                         Else
@@ -370,7 +370,7 @@ Partial Public Class frmMain
                         Dim strRegKeyCheckSum As String
                         ' Same two-pass rule: a new reading is reported only after it repeats on
                         ' the next pass.
-                        strRegKeyCheckSum = SHACheckSum(objRegKey.Value)
+                        strRegKeyCheckSum = MD5CheckSum(objRegKey.Value)
                         If strRegKeyCheckSum = objRegKey.LocalCheckSum Then
                             ShowChanges(objRegKey, objRegKey.LocalCheckSum <> objRegKey.Checksum)
                         Else

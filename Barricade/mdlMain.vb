@@ -65,47 +65,47 @@ Module mdlMain
     End Sub
 
     ''' <summary>
-    ''' Despite the name, the hash is MD5 in Base64: 16 bytes give a 24-character string. Nothing in
+    ''' The hash is MD5 in Base64: 16 bytes give a 24-character string. Nothing in
     ''' gives Nothing out.
     ''' </summary>
-    Public Function SHACheckSum(ByVal strText As String) As String
-        Dim oSha As System.Security.Cryptography.HashAlgorithm
+    Public Function MD5CheckSum(ByVal strText As String) As String
+        Dim oMD5 As System.Security.Cryptography.HashAlgorithm
         Dim oEnc As System.Text.ASCIIEncoding
 
         Dim bToHash() As Byte
-        Dim bSHA() As Byte
+        Dim bMD5() As Byte
 
         Threading.Thread.CurrentThread.Priority = System.Threading.ThreadPriority.Lowest
 
-        oSha = System.Security.Cryptography.MD5.Create()
+        oMD5 = System.Security.Cryptography.MD5.Create()
         oEnc = New System.Text.ASCIIEncoding
 
         If Not strText Is Nothing Then
             ' ASCII encoding turns every non-ASCII character into "?", so texts that differ only
             ' in such characters hash alike.
             bToHash = oEnc.GetBytes(strText)
-            bSHA = oSha.ComputeHash(bToHash)
-            Return Convert.ToBase64String(bSHA)
+            bMD5 = oMD5.ComputeHash(bToHash)
+            Return Convert.ToBase64String(bMD5)
         Else
             Return Nothing
         End If
     End Function
 
-    Public Function SHACheckSumFile(ByVal strFile As String) As String
+    Public Function MD5CheckSumFile(ByVal strFile As String) As String
         Dim oFI As System.IO.FileStream
-        Dim oSha As System.Security.Cryptography.HashAlgorithm
+        Dim oMD5 As System.Security.Cryptography.HashAlgorithm
 
         Dim bToHash() As Byte
-        Dim bSHA() As Byte
+        Dim bMD5() As Byte
 
         Threading.Thread.CurrentThread.Priority = System.Threading.ThreadPriority.Lowest
 
-        oSha = System.Security.Cryptography.MD5.Create()
+        oMD5 = System.Security.Cryptography.MD5.Create()
 
         Try
             oFI = System.IO.File.OpenRead(strFile)
             ' A file too long for one buffer is hashed as it is read; a copy of it would fail alike.
-            If oFI.Length >= Integer.MaxValue Then Return Convert.ToBase64String(oSha.ComputeHash(oFI))
+            If oFI.Length >= Integer.MaxValue Then Return Convert.ToBase64String(oMD5.ComputeHash(oFI))
 
             ' ReDim takes an upper bound, so the buffer is one byte longer than the file and that
             ' last byte stays zero. It is part of the hash, so compare only against checksums made
@@ -114,9 +114,9 @@ Module mdlMain
 
             oFI.Read(bToHash, 0, CInt(oFI.Length))
 
-            bSHA = oSha.ComputeHash(bToHash)
+            bMD5 = oMD5.ComputeHash(bToHash)
 
-            Return Convert.ToBase64String(bSHA)
+            Return Convert.ToBase64String(bMD5)
         Catch newEx As Exception
             ' If the file cannot be read directly, a temporary copy is hashed instead. If the copy
             ' also fails, the result is Nothing.
@@ -138,7 +138,7 @@ Module mdlMain
                 IO.File.Copy(strFile, strTempFileCopy)
 
                 Dim strHash As String
-                strHash = SHACheckSumFile(strTempFileCopy)
+                strHash = MD5CheckSumFile(strTempFileCopy)
 
                 Try
                     IO.File.Delete(strTempFileCopy)

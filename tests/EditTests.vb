@@ -30,7 +30,7 @@ Public Class EditTests
         Assert.Equal({"Введите имя.", "Такой объект уже есть в списке."}, texts)
         Assert.Equal("Добавить файл", objEdit.Text)
         Assert.Equal(2, Config.Files.Count)
-        Assert.Equal(SHACheckSumFile(strFile), Config.Files(1).Checksum)
+        Assert.Equal(MD5CheckSumFile(strFile), Config.Files(1).Checksum)
         Assert.Equal({"a", "b"}, objForm.tvObj.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Assert.Same(Config.Files(1), objForm.tvObj.Nodes(0).Nodes(1).Tag)
     End Sub
@@ -59,7 +59,7 @@ Public Class EditTests
         Dim objFolder As BarricadeItemFolder = Config.Folders(0)
         Assert.Equal(strFolder, objFolder.Path)
         Assert.True(objFolder.Recursive)
-        Assert.Equal(SHACheckSum(objFolder.Value), objFolder.Checksum)
+        Assert.Equal(MD5CheckSum(objFolder.Value), objFolder.Checksum)
         Assert.Equal("docs", objForm.tvObj.Nodes(1).Nodes(0).Text)
     End Sub
 
@@ -112,7 +112,7 @@ Public Class EditTests
         Assert.Equal(RegistryHive.CurrentUser, objValue.RegHive)
         Assert.Equal(strKey.ToLower, objValue.Path.ToLower)
         Assert.Equal("blue", objValue.Value)
-        Assert.Equal(SHACheckSum("blue"), objValue.Checksum)
+        Assert.Equal(MD5CheckSum("blue"), objValue.Checksum)
         Assert.Equal("Colour", objForm.tvObj.Nodes(2).Nodes(0).Text)
     End Sub
 
@@ -144,7 +144,7 @@ Public Class EditTests
         Assert.Equal(RegistryHive.CurrentUser, objKey.RegHive)
         Assert.Equal(strKey.ToLower, objKey.Path.ToLower)
         Assert.True(objKey.Recursive)
-        Assert.Equal(SHACheckSum(objKey.Value), objKey.Checksum)
+        Assert.Equal(MD5CheckSum(objKey.Value), objKey.Checksum)
         Assert.Contains("\sub", objKey.Value)
         Assert.Equal({"tests", "picked"}, objForm.tvObj.Nodes(3).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
     End Sub

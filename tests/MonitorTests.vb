@@ -10,7 +10,7 @@ Public Class MonitorTests
     ''' <summary>A file watched with its current checksum, as Add leaves it.</summary>
     Private Function WatchedFile(ByVal strName As String, ByVal strPath As String) As BarricadeItemFile
         Dim objFile As New BarricadeItemFile(strName, strPath)
-        objFile.Checksum = SHACheckSumFile(strPath)
+        objFile.Checksum = MD5CheckSumFile(strPath)
         Return objFile
     End Function
 
@@ -35,22 +35,22 @@ Public Class MonitorTests
         ' A wildcard path needs a root without wildcards; under MONO_IOMAP "\.\" is the file system's root.
         Dim strPattern As String = "\." & strLogs.Replace("/", "\") & "\*.txt"
         Dim objPattern As New BarricadeItemFile("logs", strPattern)
-        objPattern.Checksum = SHACheckSum(String.Concat(GetFiles(strPattern).Cast(Of String).Select(Function(f) SHACheckSumFile(f))))
+        objPattern.Checksum = MD5CheckSum(String.Concat(GetFiles(strPattern).Cast(Of String).Select(Function(f) MD5CheckSumFile(f))))
         Dim objFolder As New BarricadeItemFolder("watched", strWatched)
-        objFolder.Checksum = SHACheckSum(objFolder.Value)
+        objFolder.Checksum = MD5CheckSum(objFolder.Value)
         Dim objValue As New BarricadeItemRegValue("colour", strKey, RegistryHive.CurrentUser, "Colour")
-        objValue.Checksum = SHACheckSum(objValue.Value)
+        objValue.Checksum = MD5CheckSum(objValue.Value)
         Dim objWildValue As New BarricadeItemRegValue("any colour", strKey.Replace("Tests\", "T*\"), RegistryHive.CurrentUser, "Colour")
-        objWildValue.Checksum = SHACheckSum(objWildValue.Value)
+        objWildValue.Checksum = MD5CheckSum(objWildValue.Value)
         Dim objWildName As New BarricadeItemRegValue("colours", strKey, RegistryHive.CurrentUser, "Col*")
-        objWildName.Checksum = SHACheckSum(objWildName.Value)
+        objWildName.Checksum = MD5CheckSum(objWildName.Value)
         Dim objGone As New BarricadeItemRegValue("gone", strGone, RegistryHive.CurrentUser, "Si*")
-        objGone.Checksum = SHACheckSum(objGone.Value)
+        objGone.Checksum = MD5CheckSum(objGone.Value)
         ' The data of a binary value is an array.
         Dim objBlob As New BarricadeItemRegValue("blob", strKey, RegistryHive.CurrentUser, "Blob")
-        objBlob.Checksum = SHACheckSum(objBlob.Value)
+        objBlob.Checksum = MD5CheckSum(objBlob.Value)
         Dim objRegKey As New BarricadeItemRegKey("key", strKey, RegistryHive.CurrentUser)
-        objRegKey.Checksum = SHACheckSum(objRegKey.Value)
+        objRegKey.Checksum = MD5CheckSum(objRegKey.Value)
         ' A wildcard path on a drive that is not there matches nothing, and the files after it are still watched.
         Dim objDrive As New BarricadeItemFile("drive", "C:\nosuch\*.txt")
 
@@ -104,7 +104,7 @@ Public Class MonitorTests
         objForm.tvChanges.SelectedNode = objForm.tvChanges.Nodes(0).Nodes(0)
         Answer(Click("Yes"))
         objForm.mnuContextChangesRefresh.PerformClick()
-        Assert.Equal(SHACheckSumFile(Path.Combine(strFolder, "a")), Config.Files(0).Checksum)
+        Assert.Equal(MD5CheckSumFile(Path.Combine(strFolder, "a")), Config.Files(0).Checksum)
         Assert.Equal(2, Count(objForm, 0))
 
         objForm.tvChanges.SelectedNode = objForm.tvChanges.Nodes(0)
@@ -134,7 +134,7 @@ Public Class MonitorTests
         objForm.mnuContextChangesRefresh.PerformClick()
 
         Assert.Equal(0, Count(objForm, 0))
-        Assert.Equal(SHACheckSumFile(Path.Combine(strFolder, "b")), Config.Files(1).Checksum)
+        Assert.Equal(MD5CheckSumFile(Path.Combine(strFolder, "b")), Config.Files(1).Checksum)
         WaitFor(Function() False, 5)
         Assert.False(objForm.HaveChanges)
     End Sub

@@ -40,13 +40,13 @@ Public Class ObjectsTests
         objForm.tvObj.SelectedNode = objForm.tvObj.Nodes(0).Nodes(0)
         Answer(Click("Yes"))
         objForm.mnuContextRefresh.PerformClick()
-        Assert.Equal(SHACheckSumFile(strA), Config.Files(0).Checksum)
+        Assert.Equal(MD5CheckSumFile(strA), Config.Files(0).Checksum)
         Assert.Equal(1, objForm.tvChanges.Nodes(0).Nodes.Count)
 
         objForm.tvObj.SelectedNode = objForm.tvObj.Nodes(0)
         Answer(Click("Yes"), Click("Yes"))
         objForm.mnuContextRefresh.PerformClick()
-        Assert.Equal(SHACheckSumFile(strB), Config.Files(1).Checksum)
+        Assert.Equal(MD5CheckSumFile(strB), Config.Files(1).Checksum)
         Assert.False(objForm.HaveChanges)
         Assert.Equal(objForm.mainIconIdle.Text, objForm.mainIcon.Text)
     End Sub
